@@ -1,0 +1,301 @@
+Imports System.IO
+Imports System.Runtime.InteropServices
+Imports Microsoft.WindowsCE.Forms
+Public Class export
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+    Private fullAppName As String = Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase
+    Private fullAppPath As String = Path.GetDirectoryName(fullAppName)
+
+    Public Declare Function CreateProcess Lib "Coredll.dll" (ByVal imageName _
+           As String, ByVal cmdLine As String, ByVal lpProcessAttributes As IntPtr, _
+           ByVal lpThreadAttributes As IntPtr, ByVal boolInheritHandles As Integer, _
+           ByVal dwCreationFlags As Integer, ByVal lpEnvironment As IntPtr, _
+           ByVal lpCurrentDir As IntPtr, ByVal si() As Byte, _
+           ByVal pi As ProcessInfo) As Integer
+
+    Public Function clicked() As Integer
+        Dim rslt As Integer
+        Dim lpProcessAttributes As IntPtr
+        Dim lpThreadAttributes As IntPtr
+        Dim lpEnvironment As IntPtr
+        Dim lpCurrentDir As IntPtr
+        Dim startUpInfo(128) As Byte
+
+        Dim procInfo As New ProcessInfo()
+
+        ' Opens the help viewer at the "export" anchor of the help file.
+        rslt = CreateProcess("\Windows\PegHelp.exe", _
+          "MileageManager.htm#export", lpProcessAttributes, _
+          lpThreadAttributes, 0, 0, _
+          lpEnvironment, lpCurrentDir, _
+          startUpInfo, procInfo)
+
+    End Function
+
+    Private arr As New ArrayList
+
+    Property add() As ArrayList
+        Get
+            Return arr
+        End Get
+        Set(ByVal Value As ArrayList)
+            arr = Value
+        End Set
+    End Property
+    Private Sub export_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        Try
+            ' Hides the soft input panel on close. Any error is ignored.
+            Me.InputPanel1.Enabled = False
+        Catch a As Exception
+        End Try
+    End Sub
+    Private Sub export_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim i As Integer
+        ' Holds fields 0 to 10 of one record. A line with more than 11 fields throws, which the
+        ' general Catch swallows.
+        Dim adder(10) As String
+        help1.Left = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 30
+        help2.Left = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 30
+        browse1.Left = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 70
+        browse2.Left = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 70
+        TextBox1.Width = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 14
+        CheckBox1.Width = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 14
+        ' Layouts for 480x640, 640x480 and 480x480 get taller controls, and 320x320 gets moved-up
+        ' controls. Other sizes keep the designer positions.
+        If (System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width = 480 And System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Height = 640) Or (System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width = 640 And System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Height = 480) Or (System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width = 480 And System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Height = 480) Then
+            Label1.Height = 40
+            Label1.Width = 190
+            Label2.Height = 40
+            Label2.Width = 240
+            Label2.Top = 86
+            TextBox1.Top = 128
+            TextBox1.Height = 40
+            browse1.Top = 178
+            browse2.Top = 178
+            CheckBox1.Top = 230
+            CheckBox1.Height = 40
+        ElseIf System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width = 320 And System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Height = 320 Then
+            browse1.Top = 92
+            browse2.Top = 92
+            CheckBox1.Top = 118
+            CheckBox1.Height = 23
+        End If
+        ' Created first so the dialog's initial directory exists.
+        System.IO.Directory.CreateDirectory("\My Documents\MileageManager")
+        Try
+            SaveFileDialog1.InitialDirectory = "\My Documents\MileageManager"
+        Catch ex As Exception
+        End Try
+        TextBox1.Text = "My Documents\MileageManager\MileageRecords.csv"
+        Try
+            ' Load clears whatever list was assigned through add and refills it from the file.
+            arr.Clear()
+            Dim strmObj As FileStream
+            ' The record file "mmd" sits next to the executable. If it is missing, arr stays empty
+            ' and export writes only the optional header.
+            If IO.File.Exists(fullAppPath + "/mmd") Then
+                strmObj = New FileStream(fullAppPath + "/mmd", FileMode.Open, FileAccess.Read)
+            Else
+                MsgBox("No records found.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            Dim strmRead As New StreamReader(strmObj)
+            Dim row As Integer = 0
+            Dim txtline As String
+            ' Read consumes one character before each ReadLine, so that character never reaches
+            ' the parser; -1 from Read ends the loop at end of file.
+            While strmRead.Read <> -1
+                txtline = strmRead.ReadLine
+                If Not txtline = "" Then
+                    ' Fields are comma-separated and the last one must end with ";". Without it,
+                    ' IndexOf returns -1 and Substring throws ArgumentOutOfRangeException, which
+                    ' is shown below.
+                    Do While txtline.Length > 0
+                        If txtline.IndexOf(",") = -1 Then
+                            adder(row) = txtline.Substring(0, txtline.IndexOf(";"))
+                            txtline = txtline.Remove(0, txtline.IndexOf(";") + 1)
+                        Else
+                            adder(row) = txtline.Substring(0, txtline.IndexOf(","))
+                            If txtline.Length = 0 Then Exit Do
+                            txtline = txtline.Remove(0, txtline.IndexOf(",") + 1)
+                        End If
+                        row = row + 1
+                    Loop
+                    Dim customer As New exmanager
+                    ' Fields by position: 0 mod_char, 1 id, 2 date, 3 amount, 4 description, 5
+                    ' oStart, 6 oFinish, 7 type, 9 distance, 10 rate.
+                    customer.id = CInt(adder(1))
+                    customer.mod_char = CChar(adder(0))
+                    customer.amount = CDbl(adder(3))
+                    customer.dates = adder(2)
+                    customer.description = adder(4)
+                    customer.oStart = adder(5)
+                    customer.oFinish = adder(6)
+                    customer.type = adder(7)
+                    customer.distance = CDbl(adder(9))
+                    customer.rate = CDbl(adder(10))
+                    arr.Add(customer)
+                    ' Reset so the next record fills the array from index 0.
+                    row = 0
+                Else
+                    ' A blank line ends reading, so any records after it are not loaded.
+                    Exit While
+                End If
+
+            End While
+            strmRead.Close()
+            strmObj.Close()
+        Catch ex As ArgumentOutOfRangeException
+            MsgBox(ex.ToString + "")
+        Catch ex As Exception
+        End Try
+    End Sub
+    Sub startExporting()
+        ' The sort runs before the file is created, so a bad date leaves an existing file
+        ' untouched.
+        ascendDate()
+        Dim strmObj As FileStream = _
+                New FileStream(TextBox1.Text, FileMode.Create)
+        strmObj.Close()
+        strmObj = New FileStream(TextBox1.Text, FileMode.Open, FileAccess.Write)
+        Try
+            Dim strmWriter As New StreamWriter(strmObj)
+            Dim textline As String
+            If CheckBox1.Checked Then
+                strmWriter.WriteLine("Type,Date,Trip Purpose,Odometer Start,Odometer Finish,Distance,Reimbursement Rate,Amount")
+                strmWriter.WriteLine("")
+            End If
+            Dim widget As exmanager
+            For i As Integer = 0 To arr.Count - 1
+                textline = ""
+                widget = CType(arr(i), exmanager)
+                ' Records marked "d" are skipped.
+                If Not widget.mod_char = "d" Then
+                    ' Rate and amount always get two decimals, e.g. 0.5 -> "0.50" and 12 ->
+                    ' "12.00". Distance uses default formatting.
+                    textline = widget.type + "," + widget.dates + "," + widget.description + "," + widget.oStart + "," + widget.oFinish + "," + widget.distance.ToString + "," + Format((widget.rate), "#0.00") + "," + Format((widget.amount), "#0.00")
+                    strmWriter.WriteLine(textline)
+                End If
+            Next
+            strmWriter.Close()
+            MsgBox("Records exported.", MsgBoxStyle.Information)
+            Me.Close()
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The pressed image shows while held. The help action fires on MouseUp.
+    ''' </summary>
+    Private Sub help1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles help1.MouseDown
+        help1.Visible = False
+        help2.Visible = True
+    End Sub
+    Private Sub help1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles help1.MouseUp
+        help1.Visible = True
+        help2.Visible = False
+        clicked()
+    End Sub
+
+
+    ''' <summary>
+    ''' Selection sort, ascending by date, in place. Each pass swaps the earliest remaining date
+    ''' into position. With 0 or 1 records the outer loop does not run.
+    ''' </summary>
+    Sub ascendDate()
+        Try
+            Dim widgetCounter As Integer
+            Dim widgetCounter2 As Integer
+            Dim temp As String
+            Dim highest As Integer = 0
+            Dim highestW As New exmanager
+            Dim WPointer As New exmanager
+            Dim pointer As New exmanager
+            For widgetCounter = 0 To arr.Count - 2
+                pointer = New exmanager
+                pointer = CType(arr(widgetCounter), exmanager)
+                temp = pointer.dates
+                highest = widgetCounter
+                For widgetCounter2 = widgetCounter + 1 To arr.Count - 1
+                    WPointer = New exmanager
+                    WPointer = CType(arr(widgetCounter2), exmanager)
+                    ' CDate throws InvalidCastException on an unparsable date. That is not caught
+                    ' here, so it reaches the menu handler's Catch.
+                    If CDate(temp) > CDate(WPointer.dates) Then
+                        highest = widgetCounter2
+                        temp = WPointer.dates
+                    End If
+                Next
+                highestW = CType(arr(widgetCounter), exmanager)
+                arr(widgetCounter) = arr(highest)
+                arr(highest) = highestW
+            Next
+        Catch ex As InvalidOperationException
+            MsgBox(ex.ToString)
+        End Try
+    End Sub
+
+    Private Sub browse1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles browse1.MouseDown
+        browse1.Visible = False
+        browse2.Visible = True
+    End Sub
+
+    Private Sub browse1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles browse1.MouseUp
+        browse1.Visible = True
+        browse2.Visible = False
+        SaveFileDialog1.FileName = TextBox1.Text
+        SaveFileDialog1.Filter = "Comma Separated Values File|*.csv"
+        SaveFileDialog1.FilterIndex = 1
+        SaveFileDialog1.ShowDialog()
+        TextBox1.Text = SaveFileDialog1.FileName
+    End Sub
+
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+        Me.Close()
+    End Sub
+
+    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+        Try
+            If IO.File.Exists(TextBox1.Text) Then
+                Dim ans As Integer
+                ans = MessageBox.Show("File Already exists, replace existing?", "MileageManager", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+                ' 1 is DialogResult.OK. Cancel is the default button, so replacing needs an
+                ' explicit choice.
+                If ans = 1 Then 'ok
+                    startExporting()
+                Else
+                    Exit Sub
+                End If
+            Else
+                startExporting()
+            End If
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Repeats Load's horizontal layout: the buttons are right-aligned to the screen width, help at
+    ''' 30 px and browse at 70 px from the edge.
+    ''' </summary>
+    Private Sub export_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+        help1.Left = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 30
+        help2.Left = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 30
+        browse1.Left = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 70
+        browse2.Left = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 70
+        TextBox1.Width = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 14
+        CheckBox1.Width = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 14
+    End Sub
+End Class
