@@ -3,7 +3,7 @@ Imports System.IO
 Public Class Start
     Dim status As Boolean
     Dim view1 As New view
-    Dim fullAppName As String = System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase
+    Dim fullAppName As String = System.Reflection.Assembly.GetExecutingAssembly.Location
     Dim fullAppPath As String = Path.GetDirectoryName(fullAppName)
 
     Private Sub Start_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -14,7 +14,7 @@ Public Class export
 
     End Sub
 
-    Private fullAppName As String = Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase
+    Private fullAppName As String = Reflection.Assembly.GetExecutingAssembly().Location
     Private fullAppPath As String = Path.GetDirectoryName(fullAppName)
 
     Public Declare Function CreateProcess Lib "Coredll.dll" (ByVal imageName _

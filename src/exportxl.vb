@@ -11,7 +11,7 @@ Public Class exportxl
 
     End Sub
 
-    Dim fullAppName As String = [Assembly].GetExecutingAssembly().GetName().CodeBase
+    Dim fullAppName As String = [Assembly].GetExecutingAssembly().Location
     Dim fullAppPath As String = Path.GetDirectoryName(fullAppName)
     Dim arr As ArrayList = New ArrayList()
 
@@ -179,7 +179,7 @@ Public Class exportxl
         tf = "<Cell><Data ss:Type=" & """" & "String" & """" & ">"
         cf = "<Cell><Data ss:Type=" & """" & "Number" & """" & ">"
 
-        folder = [Assembly].GetExecutingAssembly().GetName().CodeBase
+        folder = [Assembly].GetExecutingAssembly().Location
         fullAppPath = Path.GetDirectoryName(folder)
         ascendDate()
 

@@ -78,6 +78,7 @@ Public Class mileage
                     tr.type = typeCombo.Text
                     tr.rate = CDbl(cFactor.Text)
                     tr.distance = CDbl(txtdistance.Text)
+                    tr.cur = curCodes(dc)
                     frm.add.RemoveAt(editind)
                     frm.add.Insert(editind, tr)
                 Else
@@ -91,6 +92,7 @@ Public Class mileage
                     tr.type = typeCombo.Text
                     tr.rate = CDbl(cFactor.Text)
                     tr.distance = CDbl(txtdistance.Text)
+                    tr.cur = curCodes(dc)
                     ' A new entry's id is the list count before Add, so the id equals its index in
                     ' frm.add. The edit path above depends on that match.
                     tr.id = frm.add.Count

@@ -37,9 +37,9 @@ Public Class pref
     Private dt As Integer
     Private oFin As Double
     ''' <summary>
-    ''' CodeBase gives the assembly location; the settings file "mmp" lives in its directory.
+    ''' Location gives the assembly's file path; the settings file "mmp" lives in its directory.
     ''' </summary>
-    Private fullAppName As String = GetExecutingAssembly().GetName.CodeBase
+    Private fullAppName As String = GetExecutingAssembly().Location
     Private fullAppPath As String = GetDirectoryName(fullAppName)
     Dim savePressed As Boolean
     ''' <summary>
@@ -117,9 +117,9 @@ Public Class pref
                 Exit Sub
             End Try
 
-            ' FileMode.Open needs the file to exist already; pref_Load creates it when it is
-            ' missing.
-            Dim fileStrm As New System.IO.FileStream(fullAppPath & "/mmp", System.IO.FileMode.Open, System.IO.FileAccess.Write)
+            ' FileMode.Create writes the file whole, so no tail of a longer old line is left
+            ' behind.
+            Dim fileStrm As New System.IO.FileStream(fullAppPath & "/mmp", System.IO.FileMode.Create, System.IO.FileAccess.Write)
             Dim streamWrite As New System.IO.StreamWriter(fileStrm)
             ' Record layout is a leading space, then currency index, rate, report format index,
             ' default type index and odometer reading, comma separated, e.g. " 0,0.45,1,0,12345".

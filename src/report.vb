@@ -67,10 +67,10 @@ Public Class report
     End Property
 
     ''' <summary>
-    ''' CodeBase gives the assembly's location, and the mmd data file is looked up in its directory.
+    ''' Location gives the assembly's file path, and the mmd data file is looked up in its directory.
     ''' Field initializers run before the constructor body, so the path is ready when Load runs.
     ''' </summary>
-    Dim fullAppName As String = System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase
+    Dim fullAppName As String = System.Reflection.Assembly.GetExecutingAssembly.Location
     Dim fullAppPath As String = Path.GetDirectoryName(fullAppName)
 
     Private Sub report_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -214,7 +214,7 @@ Public Class report
         DateTimePickerFrom.Visible = True
         DateTimePickerTo.Visible = True
         typeCombo.SelectedIndex = 0 'by default display all types of expenses
-        dateSet = False 'no date range set by default
+        dateSet = RadioButton2.Checked 'rows follow the range while Date Range is checked
         ' The widths below follow the screen width, not the form's client width. report_Resize
         ' repeats this block, and the two copies must stay identical.
         TabControl1.Height = Me.ClientSize.Height() 'sets the height of the TabControl upon form resize
@@ -383,9 +383,8 @@ Public Class report
             Dim Writer As New StreamWriter(evoFile)
             Writer.WriteLine("Mileage Report")
             Writer.WriteLine("")
-            ' The From/To line follows RadioButton2.Checked, while row filtering below follows
-            ' dateSet. Only the radio Click handlers change dateSet. Load sets dateSet to False,
-            ' while the designer starts with Date Range checked.
+            ' The From/To line follows RadioButton2.Checked and row filtering below follows
+            ' dateSet. Load and the radio Click handlers keep the two in step.
             If RadioButton2.Checked Then
                 Writer.WriteLine("From:," & CStr(dt1) & ",To:," & CStr(dt2))
                 Writer.WriteLine("")

@@ -14,7 +14,7 @@ Public Class view
 #Region " Member Variables "
 
     ' The fully-qualified application name.
-    Private fullAppName As String = Assembly.GetExecutingAssembly().GetName().CodeBase
+    Private fullAppName As String = Assembly.GetExecutingAssembly().Location
     ' The local application path.
     Private fullAppPath As String = System.IO.Path.GetDirectoryName(fullAppName)
     Private Panel2TopI As Integer
@@ -362,11 +362,11 @@ Public Class view
     End Sub
 
     ''' <summary>
-    ''' Preferences go to mmp with the same leading space as the records file. FileMode.Open needs
-    ''' mmp to exist already.
+    ''' Preferences go to mmp with the same leading space as the records file. FileMode.Create
+    ''' writes mmp whole, so no tail of a longer old line is left behind.
     ''' </summary>
     Private Sub view_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        Dim fs3 As New FileStream(fullAppPath + "/mmp", FileMode.Open, FileAccess.Write)
+        Dim fs3 As New FileStream(fullAppPath + "/mmp", FileMode.Create, FileAccess.Write)
         Dim sr3 As New StreamWriter(CType(fs3, Stream))
         Dim ln As String
         ln = " " + dc.ToString + "," + dp.ToString + "," + dr.ToString + "," + dt.ToString + "," + oFin.ToString
