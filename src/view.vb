@@ -372,7 +372,7 @@ Public Class view
         ln = " " + dc.ToString + "," + dp.ToString + "," + dr.ToString + "," + dt.ToString + "," + oFin.ToString
         sr3.WriteLine(ln)
         sr3.Close()
-        Application.Exit()
+        Application.ExitThread()
     End Sub
 
     Private Sub view_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
