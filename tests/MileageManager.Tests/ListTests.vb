@@ -55,7 +55,7 @@ Public Class ListTests
     End Sub
 
     <Fact>
-    Public Sub AmountFilter_RefusesAnEmptyBox_AndAReversedRangeLeavesTheList()
+    Public Sub Filters_RefuseAnEmptyAmountBox_AndReversedRangesLeaveTheList()
         Dim list = ListOfThree()
         list.MenuItem47.PerformClick()
         list.MenuItem10.PerformClick()
@@ -64,7 +64,10 @@ Public Class ListTests
         Assert.True(list.Panel2.Visible)
         list.txtfrom.Text = "20" : list.txtto.Text = "6"
         Press(list.oka1)
-        Assert.Equal({"Please enter an Amount range.", "Invalid range entered."}, Messages)
+        list.MenuItem12.PerformClick()
+        list.dtpfrom.Value = #3/3/2026# : list.dtpto.Value = #3/1/2026#
+        Press(list.ok1)
+        Assert.Equal({"Please enter an Amount range.", "Invalid range entered.", "Invalid range selected."}, Messages)
         Assert.Equal({"3/2/2026 10.00 Client", "3/1/2026 30.00 Fair"}, Rows(list))
     End Sub
 

@@ -3,6 +3,8 @@ Public Class TripTests
 
     <Fact>
     Public Sub List_ShowsStoredTrips_WithoutDeletedOnes_AndTheTotalInTheCurrency()
+        OpenList()
+        Assert.Equal("", Stored("mmd"))
         Module2.dc = 1
         WriteTrips("n,0,3/1/2026,10.00,Client,100,120,Business,EUR,20,0.500;",
                    "d,1,3/2/2026,99.00,Gone,120,318,Business,EUR,198,0.500;",
