@@ -1,5 +1,5 @@
 ''' <summary>
-''' The About box sized for screens with an 800 px side.
+''' The About box of About_Vga, sized for screens with an 800 px side.
 ''' </summary>
 Partial Public Class About_Wvga
 
