@@ -29,7 +29,7 @@ Partial Public Class Viewdetail
         Dim index As view.verticalindex = CType(frm.vertical(frm.ListView1.SelectedIndices(0)), view.verticalindex)
         Dim data As view.exmanager = CType(frm.add(index.index), view.exmanager)
         ' Rate shows three decimals and amount two, so 0.5 becomes "0.500" and 12 becomes "12.00".
-        WebBrowser1.DocumentText = "<b>Mileage Details:</b><hr><p><b>Type:</b> " & data.type & "<p><b>Date:</b> " & data.dates & "<p><b>Reimbursement Rate:</b> " & Format(data.rate, "#0.000") & " " & data.cur & "<p><b>Distance:</b> " & data.distance & "<p><b>Amount:</b> " & Format(data.amount, "#0.00") & "<p><b>Odometer Start:</b> " & data.oStart & "<p><b>Odometer Finish:</b> " & data.oFinish & "<p><b>Description:</b> " & data.description
+        WebBrowser1.DocumentText = "<b>Mileage Details:</b><hr><p><b>Type:</b> " & Net.WebUtility.HtmlEncode(data.type) & "<p><b>Date:</b> " & data.dates & "<p><b>Reimbursement Rate:</b> " & Format(data.rate, "#0.000") & " " & data.cur & "<p><b>Distance:</b> " & data.distance & "<p><b>Amount:</b> " & Format(data.amount, "#0.00") & "<p><b>Odometer Start:</b> " & data.oStart & "<p><b>Odometer Finish:</b> " & data.oFinish & "<p><b>Description:</b> " & Net.WebUtility.HtmlEncode(data.description)
     End Sub
 
     Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click

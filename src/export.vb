@@ -63,8 +63,9 @@ Public Class export
     Private Sub export_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
         ' Holds fields 0 to 10 of one record. A line with more than 11 fields throws, which the
-        ' general Catch swallows.
+        ' general Catch reports.
         Dim adder(10) As String
+        Dim strmObj As FileStream = Nothing
         help1.Left = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 30
         help2.Left = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 30
         browse1.Left = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 70
@@ -101,7 +102,6 @@ Public Class export
         Try
             ' Load clears whatever list was assigned through add and refills it from the file.
             arr.Clear()
-            Dim strmObj As FileStream
             ' The record file "mmd" sits next to the executable. If it is missing, arr stays empty
             ' and export writes only the optional header.
             If IO.File.Exists(fullAppPath + "/mmd") Then
@@ -137,14 +137,14 @@ Public Class export
                     ' oStart, 6 oFinish, 7 type, 9 distance, 10 rate.
                     customer.id = CInt(adder(1))
                     customer.mod_char = CChar(adder(0))
-                    customer.amount = CDbl(adder(3))
+                    customer.amount = Double.Parse(adder(3), CultureInfo.InvariantCulture)
                     customer.dates = adder(2)
-                    customer.description = adder(4)
-                    customer.oStart = adder(5)
-                    customer.oFinish = adder(6)
-                    customer.type = adder(7)
-                    customer.distance = CDbl(adder(9))
-                    customer.rate = CDbl(adder(10))
+                    customer.description = FromRecordText(adder(4))
+                    customer.oStart = FromRecordText(adder(5))
+                    customer.oFinish = FromRecordText(adder(6))
+                    customer.type = FromRecordText(adder(7))
+                    customer.distance = Double.Parse(adder(9), CultureInfo.InvariantCulture)
+                    customer.rate = Double.Parse(adder(10), CultureInfo.InvariantCulture)
                     arr.Add(customer)
                     ' Reset so the next record fills the array from index 0.
                     row = 0
@@ -159,6 +159,9 @@ Public Class export
         Catch ex As ArgumentOutOfRangeException
             MsgBox(ex.ToString + "")
         Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
+            If strmObj IsNot Nothing Then strmObj.Close()
         End Try
     End Sub
     Sub startExporting()
@@ -184,7 +187,7 @@ Public Class export
                 If Not widget.mod_char = "d" Then
                     ' Rate and amount always get two decimals, e.g. 0.5 -> "0.50" and 12 ->
                     ' "12.00". Distance uses default formatting.
-                    textline = widget.type + "," + widget.dates + "," + widget.description + "," + widget.oStart + "," + widget.oFinish + "," + widget.distance.ToString + "," + Format((widget.rate), "#0.00") + "," + Format((widget.amount), "#0.00")
+                    textline = CsvField(widget.type) + "," + widget.dates + "," + CsvField(widget.description) + "," + widget.oStart + "," + widget.oFinish + "," + widget.distance.ToString + "," + Format((widget.rate), "#0.00") + "," + Format((widget.amount), "#0.00")
                     strmWriter.WriteLine(textline)
                 End If
             Next

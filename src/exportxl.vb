@@ -56,6 +56,7 @@ Public Class exportxl
     Private Sub export_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim x As Integer
         Dim dbValue(10) As String
+        Dim file As FileStream = Nothing
 
         ' Aligned to the screen width, not the form's client width. Resize reapplies the same
         ' rule.
@@ -96,7 +97,6 @@ Public Class exportxl
 
         Try
             arr.Clear()
-            Dim file As FileStream
             ' Without this file the list stays empty and an export writes only the header and
             ' footer templates.
             If System.IO.File.Exists(fullAppPath + "/mmd") Then
@@ -135,19 +135,19 @@ Public Class exportxl
                 End While
                 ' Field order: 0 flag, 1 id, 2 date, 3 amount, 4 description, 5 and 6 odometer, 7
                 ' type, 9 distance, 10 rate. Field 8 is read but not stored. A conversion failure
-                ' or a twelfth field ends loading silently, and the records already added stay in
-                ' arr.
+                ' or a twelfth field ends loading with a message, and the records already added
+                ' stay in arr.
                 Dim pMan As exmanager = New exmanager
                 pMan.id = CInt(dbValue(1))
                 pMan.mod_char = CChar(dbValue(0))
-                pMan.amount = CDbl(dbValue(3))
+                pMan.amount = Double.Parse(dbValue(3), CultureInfo.InvariantCulture)
                 pMan.dates = dbValue(2)
-                pMan.description = dbValue(4)
-                pMan.oStart = dbValue(5)
-                pMan.oFinish = dbValue(6)
-                pMan.type = dbValue(7)
-                pMan.distance = CDbl(dbValue(9))
-                pMan.rate = CDbl(dbValue(10))
+                pMan.description = FromRecordText(dbValue(4))
+                pMan.oStart = FromRecordText(dbValue(5))
+                pMan.oFinish = FromRecordText(dbValue(6))
+                pMan.type = FromRecordText(dbValue(7))
+                pMan.distance = Double.Parse(dbValue(9), CultureInfo.InvariantCulture)
+                pMan.rate = Double.Parse(dbValue(10), CultureInfo.InvariantCulture)
                 arr.Add(pMan)
                 ' Reset so the next line fills dbValue from index 0 again.
                 x = 0
@@ -157,7 +157,9 @@ Public Class exportxl
         Catch ex As ArgumentOutOfRangeException
             MsgBox(ex.ToString & "")
         Catch ex As Exception
-
+            MsgBox(ex.ToString)
+        Finally
+            If file IsNot Nothing Then file.Close()
         End Try
 
     End Sub
@@ -211,9 +213,9 @@ Public Class exportxl
                     ' Alternates shaded (style s22) and plain rows. The flag only flips on rows
                     ' that are written, so skipped records do not break the pattern.
                     If once = False Then
-                        earn = "<Row>" + td + c.type + cloese + _
+                        earn = "<Row>" + td + Net.WebUtility.HtmlEncode(c.type) + cloese + _
                         td + c.dates + cloese + _
-                        td + c.description + cloese + _
+                        td + Net.WebUtility.HtmlEncode(c.description) + cloese + _
                         td + c.oStart + cloese + _
                         td + c.oFinish + cloese + _
                         ce + c.distance.ToString + cloese + _
@@ -223,9 +225,9 @@ Public Class exportxl
 
                         once = True
                     Else
-                        earn = "<Row>" + tf + c.type + cloese + _
+                        earn = "<Row>" + tf + Net.WebUtility.HtmlEncode(c.type) + cloese + _
                         tf + c.dates + cloese + _
-                        tf + c.description + cloese + _
+                        tf + Net.WebUtility.HtmlEncode(c.description) + cloese + _
                         tf + c.oStart + cloese + _
                         tf + c.oFinish + cloese + _
                         cf + c.distance.ToString + cloese + _
@@ -249,6 +251,7 @@ Public Class exportxl
             While reading.Read <> -1
                 writing.WriteLine(reading.ReadLine())
             End While
+            reading.Close()
 
             writing.Close()
             file.Close()

@@ -57,10 +57,18 @@ Public Class mileage
         Catch ex As Exception
         End Try
         ' savePressed is set True in Load, and only Cancel sets it False, so any close other than
-        ' Cancel stores the entry.
+        ' Cancel stores the entry once its figures are numbers.
         If savePressed = False Then
 
         Else
+            ' A figure that is not a number keeps the form open, so the entry is not lost.
+            Try
+                Dim figures As Double = CDbl(txtamount.Text) + CDbl(cFactor.Text) + CDbl(txtdistance.Text)
+            Catch e2 As InvalidCastException
+                MsgBox("Please enter valid numbers for distance, rate and amount.", MsgBoxStyle.Exclamation)
+                e.Cancel = True
+                Exit Sub
+            End Try
             Try
                 ' Edit mode replaces the entry in place: RemoveAt then Insert at editind keeps its
                 ' position in frm.add. This relies on the stored id still matching the entry's

@@ -123,9 +123,10 @@ Public Class pref
             Dim streamWrite As New System.IO.StreamWriter(fileStrm)
             ' Record layout is a leading space, then currency index, rate, report format index,
             ' default type index and odometer reading, comma separated, e.g. " 0,0.45,1,0,12345".
+            ' The numbers are written with "." whatever the culture, as Val in Start reads them.
             ' The default line in pref_Load uses the same five fields, so both must change
             ' together.
-            Dim s As String = " " & ComboBox1.SelectedIndex.ToString & "," & rateBox.Text & "," & ComboBox3.SelectedIndex.ToString & "," & ComboBox4.SelectedIndex.ToString & "," & readingBox.Text
+            Dim s As String = " " & ComboBox1.SelectedIndex.ToString & "," & Module2.dp.ToString(CultureInfo.InvariantCulture) & "," & ComboBox3.SelectedIndex.ToString & "," & ComboBox4.SelectedIndex.ToString & "," & Module2.oFin.ToString(CultureInfo.InvariantCulture)
 
             streamWrite.WriteLine(s)
             streamWrite.Close()

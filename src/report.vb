@@ -76,10 +76,10 @@ Public Class report
     Private Sub report_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim t As Integer
         ' This array holds indices 0 to 10, the eleven fields of one record. A record with more
-        ' fields raises IndexOutOfRangeException. The bare Catch swallows it and loading stops
+        ' fields raises IndexOutOfRangeException. The last Catch reports it and loading stops
         ' there.
         Dim tempArr(10) As String
-        Dim evoFile As FileStream
+        Dim evoFile As FileStream = Nothing
         Dim reader As StreamReader
         Dim tempS As String
         Dim tempExp As exmanager
@@ -276,18 +276,18 @@ Public Class report
                 tempExp = New exmanager
                 ' Field order is: 0 mod_char, 1 id, 2 date, 3 amount, 4 description, 5 and 6
                 ' odometer, 7 type, 9 distance, 10 rate. Index 8 is never read. Non-numeric text
-                ' in fields 1, 3, 9 or 10 makes CInt or CDbl throw, which the bare Catch swallows,
-                ' so only the records added before that line are kept.
+                ' in fields 1, 3, 9 or 10 makes the conversion throw, which the last Catch
+                ' reports, so only the records added before that line are kept.
                 tempExp.id = CInt(tempArr(1))
                 tempExp.mod_char = CChar(tempArr(0))
-                tempExp.amount = CDbl(tempArr(3))
+                tempExp.amount = Double.Parse(tempArr(3), CultureInfo.InvariantCulture)
                 tempExp.dates = CStr(tempArr(2))
-                tempExp.description = CStr(tempArr(4))
-                tempExp.oStart = CStr(tempArr(5))
-                tempExp.oFinish = CStr(tempArr(6))
-                tempExp.type = CStr(tempArr(7))
-                tempExp.distance = CDbl(tempArr(9))
-                tempExp.rate = CDbl(tempArr(10))
+                tempExp.description = FromRecordText(tempArr(4))
+                tempExp.oStart = FromRecordText(tempArr(5))
+                tempExp.oFinish = FromRecordText(tempArr(6))
+                tempExp.type = FromRecordText(tempArr(7))
+                tempExp.distance = Double.Parse(tempArr(9), CultureInfo.InvariantCulture)
+                tempExp.rate = Double.Parse(tempArr(10), CultureInfo.InvariantCulture)
                 arr.Add(tempExp)
                 ' t must be back at 0 before the next line is split, or every field of the next
                 ' record shifts to a higher index.
@@ -299,8 +299,10 @@ Public Class report
         Catch ex As System.ArgumentOutOfRangeException
             ' Records read before the error stay in the list and are still sorted and reported.
             MsgBox(ex.ToString & "")
-        Catch
-            'no record read
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
+            If evoFile IsNot Nothing Then evoFile.Close()
         End Try
         ' This runs even after a failed read, so whatever was loaded still gets sorted. Reports
         ' are written in list order, so this sort is what makes both reports date-ascending. It is
@@ -409,7 +411,7 @@ Public Class report
                     If typeCombo.SelectedIndex = 0 Then
                         If Not dateSet Then
                             tab = 0
-                            tempString = tempString & extemp.dates & "," & extemp.description & ","
+                            tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                             If CheckBox2.Checked Then
                                 tempString = tempString & extemp.oStart & "," & extemp.oFinish & ","
                             End If
@@ -433,7 +435,7 @@ Public Class report
                             ' come from the pickers' short-date text, so both hold midnight.
                             If ((dt1.CompareTo(tempDate) <= 0) And (dt2.CompareTo(tempDate) >= 0)) Then
                                 tab = 0
-                                tempString = tempString & extemp.dates & "," & extemp.description & ","
+                                tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                                 If CheckBox2.Checked Then
                                     tempString = tempString & extemp.oStart & "," & extemp.oFinish & ","
                                 End If
@@ -450,7 +452,7 @@ Public Class report
                         'business
                         If Not dateSet And extemp.type = "Business" Then
                             tab = 0
-                            tempString = tempString & extemp.dates & "," & extemp.description & ","
+                            tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                             If CheckBox2.Checked Then
                                 tempString = tempString & extemp.oStart & "," & extemp.oFinish & ","
                             End If
@@ -470,7 +472,7 @@ Public Class report
                             tempDate = CDate(extemp.dates)
                             If ((dt1.CompareTo(tempDate) <= 0) And (dt2.CompareTo(tempDate) >= 0)) And extemp.type = "Business" Then
                                 tab = 0
-                                tempString = tempString & extemp.dates & "," & extemp.description & ","
+                                tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                                 If CheckBox2.Checked Then
                                     tempString = tempString & extemp.oStart & "," & extemp.oFinish & ","
                                 End If
@@ -486,7 +488,7 @@ Public Class report
                     ElseIf typeCombo.SelectedIndex = 2 Then
                         If Not dateSet And extemp.type = "Personal" Then
                             tab = 0
-                            tempString = tempString & extemp.dates & "," & extemp.description & ","
+                            tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                             If CheckBox2.Checked Then
                                 tempString = tempString & extemp.oStart & "," & extemp.oFinish & ","
                             End If
@@ -504,7 +506,7 @@ Public Class report
                             tempDate = CDate(extemp.dates)
                             If ((dt1.CompareTo(tempDate) <= 0) And (dt2.CompareTo(tempDate) >= 0)) And extemp.type = "Personal" Then
                                 tab = 0
-                                tempString = tempString & extemp.dates & "," & extemp.description & ","
+                                tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                                 If CheckBox2.Checked Then
                                     tempString = tempString & extemp.oStart & "," & extemp.oFinish & ","
                                 End If
@@ -537,6 +539,7 @@ Public Class report
             evoFile.Close()
             MsgBox("Mileage Report saved.", MsgBoxStyle.Information)
         Catch ex As Exception
+            evoFile.Close()
             MsgBox("Exception" & ex.ToString())
         End Try
     End Sub
@@ -587,7 +590,7 @@ Public Class report
                         If Not dateSet Then
                             tab = 0
                             Writer.WriteLine("<tr>")
-                            Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & extemp.description & "</td>")
+                            Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & Net.WebUtility.HtmlEncode(extemp.description) & "</td>")
                             If CheckBox2.Checked Then
                                 Writer.WriteLine("<td width=""13%"" align=""left"">&nbsp;&nbsp;" & extemp.oStart & "</td>")
                                 Writer.WriteLine("<td width=""13%"" align=""left"">&nbsp;&nbsp;" & extemp.oFinish & "</td>")
@@ -605,7 +608,7 @@ Public Class report
                             If ((dt1.CompareTo(tempDate) <= 0) And (dt2.CompareTo(tempDate) >= 0)) Then
                                 tab = 0
                                 Writer.WriteLine("<tr>")
-                                Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & extemp.description & "</td>")
+                                Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & Net.WebUtility.HtmlEncode(extemp.description) & "</td>")
                                 If CheckBox2.Checked Then
                                     Writer.WriteLine("<td width=""13%"" align=""left"">&nbsp;&nbsp;" & extemp.oStart & "</td>")
                                     Writer.WriteLine("<td width=""13%"" align=""left"">&nbsp;&nbsp;" & extemp.oFinish & "</td>")
@@ -624,7 +627,7 @@ Public Class report
                         If Not dateSet And extemp.type = "Business" Then
                             tab = 0
                             Writer.WriteLine("<tr>")
-                            Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & extemp.description & "</td>")
+                            Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & Net.WebUtility.HtmlEncode(extemp.description) & "</td>")
                             If CheckBox2.Checked Then
                                 Writer.WriteLine("<td width=""13%"" align=""left"">&nbsp;&nbsp;" & extemp.oStart & "</td>")
                                 Writer.WriteLine("<td width=""13%"" align=""left"">&nbsp;&nbsp;" & extemp.oFinish & "</td>")
@@ -642,7 +645,7 @@ Public Class report
                             If ((dt1.CompareTo(tempDate) <= 0) And (dt2.CompareTo(tempDate) >= 0)) And extemp.type = "Business" Then
                                 tab = 0
                                 Writer.WriteLine("<tr>")
-                                Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & extemp.description & "</td>")
+                                Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & Net.WebUtility.HtmlEncode(extemp.description) & "</td>")
                                 If CheckBox2.Checked Then
                                     Writer.WriteLine("<td width=""13%"" align=""left"">&nbsp;&nbsp;" & extemp.oStart & "</td>")
                                     Writer.WriteLine("<td width=""13%"" align=""left"">&nbsp;&nbsp;" & extemp.oFinish & "</td>")
@@ -660,7 +663,7 @@ Public Class report
                         If Not dateSet And extemp.type = "Personal" Then
                             tab = 0
                             Writer.WriteLine("<tr>")
-                            Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & extemp.description & "</td>")
+                            Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & Net.WebUtility.HtmlEncode(extemp.description) & "</td>")
                             If CheckBox2.Checked Then
                                 Writer.WriteLine("<td width=""13%"" align=""left"">&nbsp;&nbsp;" & extemp.oStart & "</td>")
                                 Writer.WriteLine("<td width=""13%"" align=""left"">&nbsp;&nbsp;" & extemp.oFinish & "</td>")
@@ -678,7 +681,7 @@ Public Class report
                             If ((dt1.CompareTo(tempDate) <= 0) And (dt2.CompareTo(tempDate) >= 0)) And extemp.type = "Personal" Then
                                 tab = 0
                                 Writer.WriteLine("<tr>")
-                                Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & extemp.description & "</td>")
+                                Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & Net.WebUtility.HtmlEncode(extemp.description) & "</td>")
                                 If CheckBox2.Checked Then
                                     Writer.WriteLine("<td width=""13%"" align=""left"">&nbsp;&nbsp;" & extemp.oStart & "</td>")
                                     Writer.WriteLine("<td width=""13%"" align=""left"">&nbsp;&nbsp;" & extemp.oFinish & "</td>")
@@ -722,11 +725,12 @@ Public Class report
             Writer.WriteLine("<tr><td width=""100%"" colspan=""7""><hr color=""#808080"" size=""1""></td></tr></table></body></html>")
             Writer.Close()
             evoFile.Close()
-            ' This is reached only when every write succeeded. A failure goes to the empty catch,
-            ' which shows no message and may leave a partly written file.
+            ' This is reached only when every write succeeded. A failure goes to the catch, which
+            ' shows it and closes the partly written file.
             MsgBox("Mileage Report saved.", MsgBoxStyle.Information)
         Catch ex As Exception
-
+            evoFile.Close()
+            MsgBox("Exception" & ex.ToString())
         End Try
     End Sub
 
@@ -734,8 +738,8 @@ Public Class report
     ''' Selection sort of arr by ascending date. Each pass picks the earliest remaining date using a
     ''' strict &gt;, so the first of several equal dates is the one moved forward. Dates are stored
     ''' as text and parsed with CDate on every comparison, which means about n*n/2 parses for n
-    ''' records. Only InvalidOperationException is caught here; a date CDate cannot parse raises
-    ''' InvalidCastException to the caller.
+    ''' records. A date CDate cannot parse ends the sort with a message, which leaves the list
+    ''' partly sorted.
     ''' </summary>
     Sub ascendDate()
         Dim i, j, large As Integer
@@ -763,7 +767,7 @@ Public Class report
                 arr.Item(i) = arr.Item(large)
                 arr.Item(large) = swapExp
             Next
-        Catch ex As System.InvalidOperationException
+        Catch ex As System.Exception
             MsgBox(ex.ToString)
         End Try
     End Sub

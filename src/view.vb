@@ -259,10 +259,10 @@ Public Class view
         Dim i As Integer
         Dim r As exmanager
         Dim s(10) As String
+        Dim fs1 As FileStream = Nothing
         Try
 
             add.Clear()
-            Dim fs1 As FileStream
             If System.IO.File.Exists(fullAppPath + "/mmd") Then
                 fs1 = New FileStream(fullAppPath + "/mmd", FileMode.Open, FileAccess.Read)
             Else
@@ -284,9 +284,8 @@ Public Class view
                 ' A blank line ends the load; later lines are not read.
                 If ln = "" Then Exit While
                 ' Fields are cut at each comma; once no comma is left, the last field ends at ";".
-                ' A comma inside description, the places or the currency splits that field and
-                ' shifts every later one, and a twelfth field would index past s, which holds 0 to
-                ' 10.
+                ' save writes the commas of the text fields as "&#44;", so a line holds
+                ' exactly the 11 fields that s, 0 to 10, takes.
                 While (ln.Length > 0)
                     If ln.IndexOf(",") = -1 Then
                         s(i) = ln.Substring(0, ln.IndexOf(";"))
@@ -301,15 +300,15 @@ Public Class view
                 r = New exmanager    ''to add the record in the file into the arraylist
                 r.id = CInt(s(1))
                 r.mod_char = CChar(s(0))
-                r.amount = CDbl(s(3))
+                r.amount = Double.Parse(s(3), CultureInfo.InvariantCulture)
                 r.dates = s(2)
-                r.description = s(4)
-                r.oStart = s(5)
-                r.oFinish = s(6)
-                r.type = s(7)
+                r.description = FromRecordText(s(4))
+                r.oStart = FromRecordText(s(5))
+                r.oFinish = FromRecordText(s(6))
+                r.type = FromRecordText(s(7))
                 r.cur = s(8)
-                r.distance = CDbl(s(9))
-                r.rate = CDbl(s(10))
+                r.distance = Double.Parse(s(9), CultureInfo.InvariantCulture)
+                r.rate = Double.Parse(s(10), CultureInfo.InvariantCulture)
                 add.Add(r)
                 ' i is reset only here, after each record, so every line fills s from 0.
                 i = 0
@@ -318,6 +317,8 @@ Public Class view
             fs1.Close()
             b()
         Catch obj As ArgumentOutOfRangeException
+            ' Closed here too, or save could not reopen mmd to write it.
+            fs1.Close()
             MsgBox(obj.ToString + "", MsgBoxStyle.OkOnly)
         End Try
     End Sub
@@ -346,11 +347,12 @@ Public Class view
                 ' The leading space is the character showfile's sr1.Read swallows. Field order
                 ' must match the s() indexes in showfile: 0 mod_char, 1 id, 2 dates, 3 amount, 4
                 ' description, 5 oStart, 6 oFinish, 7 type, 8 cur, 9 distance, 10 rate. The
-                ' closing ";" ends the last field.
+                ' closing ";" ends the last field. Numbers are written with "." whatever the culture,
+                ' because "," separates the fields.
                 ln = " " + r.mod_char + "," + r.id.ToString + "," + r.dates _
-                     + "," + Format(r.amount, "#0.00") + "," + r.description _
-                     + "," + r.oStart + "," + r.oFinish _
-                     + "," + r.type + "," + r.cur + "," + r.distance.ToString + "," + Format(r.rate, "#0.000") + ";"
+                     + "," + r.amount.ToString("#0.00", CultureInfo.InvariantCulture) + "," + ToRecordText(r.description) _
+                     + "," + ToRecordText(r.oStart) + "," + ToRecordText(r.oFinish) _
+                     + "," + ToRecordText(r.type) + "," + r.cur + "," + r.distance.ToString(CultureInfo.InvariantCulture) + "," + r.rate.ToString("#0.000", CultureInfo.InvariantCulture) + ";"
                 ''preceding space in the above line...totally necessary...dont touch it. reason unknown
                 sr2.WriteLine(ln)
             Next
@@ -369,7 +371,7 @@ Public Class view
         Dim fs3 As New FileStream(fullAppPath + "/mmp", FileMode.Create, FileAccess.Write)
         Dim sr3 As New StreamWriter(CType(fs3, Stream))
         Dim ln As String
-        ln = " " + dc.ToString + "," + dp.ToString + "," + dr.ToString + "," + dt.ToString + "," + oFin.ToString
+        ln = " " + dc.ToString + "," + dp.ToString(CultureInfo.InvariantCulture) + "," + dr.ToString + "," + dt.ToString + "," + oFin.ToString(CultureInfo.InvariantCulture)
         sr3.WriteLine(ln)
         sr3.Close()
         Application.ExitThread()

@@ -56,4 +56,37 @@ Public Class ExportTests
         Assert.Equal("Business3/3/2026Client100120200.5010.00", rows(2).InnerText)
         Assert.NotNull(book.SelectSingleNode("/ss:Workbook/ss:Styles/ss:Style[@ss:ID='s22']/ss:Interior", ns))
     End Sub
+
+    <Fact>
+    Public Sub BothExports_KeepAPurposeWithCommasQuotesAndMarkupWhole()
+        WriteTrips("n,0,3/3/2026,10.00,Fish &amp; chips&#44; ""large"" <2>,100,120,Business,,20,0.500;")
+        Dim file = Path.Combine(Folder, "text.csv")
+        IO.File.Delete(file)
+        OpenList().MenuItem51.PerformClick()
+        Dim form = OpenForm(Of export)()
+        form.TextBox1.Text = file
+        form.CheckBox1.Checked = False
+        form.MenuItem1.PerformClick()
+        Assert.Equal("Business,3/3/2026,""Fish & chips, """"large"""" <2>"",100,120,20,0.50,10.00", IO.File.ReadAllText(file).TrimEnd())
+
+        file = Path.Combine(Folder, "text.xml")
+        IO.File.Delete(file)
+        OpenList().MenuItem52.PerformClick()
+        Dim sheet = OpenForm(Of exportxl)()
+        sheet.TextBox1.Text = file
+        sheet.MenuItem1.PerformClick()
+        Dim book As New Xml.XmlDocument
+        book.Load(file)
+        Assert.Contains("Fish & chips, ""large"" <2>", book.DocumentElement.InnerText)
+    End Sub
+
+    <Fact>
+    Public Sub BothExports_SayWhenAStoredTripCannotBeRead()
+        Dim list = OpenList()
+        WriteTrips("n,0,3/3/2026,ten,Client,100,120,Business,,20,0.500;")
+        list.MenuItem51.PerformClick()
+        list.MenuItem52.PerformClick()
+        Assert.Equal(2, Messages.Count)
+        Assert.All(Messages, Sub(m) Assert.StartsWith("System.FormatException", m))
+    End Sub
 End Class

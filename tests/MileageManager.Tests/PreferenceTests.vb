@@ -55,10 +55,26 @@ Public Class PreferenceTests
     End Sub
 
     <Fact>
-    Public Sub ClosingTheList_WritesThePreferencesAndEndsTheProgram()
+    Public Sub InACommaCulture_Save_WritesFiguresTheNextStartReads()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Dim form = OpenPreferences(OpenList())
+        form.rateBox.Text = "0,45"
+        form.readingBox.Text = "12345,5"
+        form.MenuItem1.PerformClick()
+        Assert.Equal(" 0,0.45,0,0,12345.5", Stored("mmp").TrimEnd())
+        Module2.dp = 0 : Module2.oFin = 0
+        Call New Start().StartLoading()
+        Assert.Equal({0.45, 12345.5}, {Module2.dp, Module2.oFin})
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheList_InACommaCulture_WritesThePreferencesAndEndsTheProgram()
         Module2.dc = 4 : Module2.dp = 0.45 : Module2.oFin = 321
-        ' Closing calls Application.Exit, which ends the message loop of the thread it runs on.
-        Dim closer As New Threading.Thread(Sub() OpenList().Close())
+        ' Closing calls Application.ExitThread, which ends the message loop of the thread it runs on.
+        Dim closer As New Threading.Thread(Sub()
+                                               Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                                               OpenList().Close()
+                                           End Sub)
         closer.Start()
         closer.Join()
         Assert.Equal(" 4,0.45,0,0,321", Stored("mmp").TrimEnd())

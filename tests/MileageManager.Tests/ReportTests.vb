@@ -58,4 +58,24 @@ Public Class ReportTests
         Assert.DoesNotContain("Fair", html)
         Assert.Contains("<b>15.25 USD</b>", html)
     End Sub
+
+    <Fact>
+    Public Sub Report_KeepsAPurposeWithACommaOrMarkupWhole()
+        WriteTrips("n,0,3/3/2026,10.00,Fish &amp; chips&#44; <2>,100,120,Business,,20,0.500;")
+        OpenList().MenuItem56.PerformClick()
+        Dim form = OpenForm(Of report)()
+        form.RadioButton1.PerformClick()
+        Assert.Contains("3/3/2026,""Fish & chips, <2>"",", Save(form, "text.csv"))
+        Module2.dr = 1
+        Assert.Contains("<td width=""23%"">Fish &amp; chips, &lt;2&gt;</td>", Save(form, "text.html"))
+    End Sub
+
+    <Fact>
+    Public Sub Report_OpensWithAMessage_WhenAStoredDateCannotBeRead()
+        Dim list = OpenList()
+        WriteTrips("n,0,someday,10.00,Client,100,120,Business,,20,0.500;",
+                   "n,1,3/2/2026,5.25,Shop,318,328.5,Personal,,10.5,0.500;")
+        list.MenuItem56.PerformClick()
+        Assert.StartsWith("System.InvalidCastException", Assert.Single(Messages))
+    End Sub
 End Class

@@ -34,6 +34,40 @@ Public Class TripTests
     End Sub
 
     <Fact>
+    Public Sub AddNew_InACommaCulture_WithACommaInThePurpose_ReloadsTheWholeTrip()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Module2.dp = 0.5 : Module2.oFin = 100.5
+        Dim list = OpenList()
+        Answer(Sub(f)
+                   Dim trip = CType(f, mileage)
+                   trip.txtdesc.Text = "Lunch, client"
+                   trip.oFinish.Text = "143"
+                   trip.MenuItem1.PerformClick()
+               End Sub)
+        list.mnuadd.PerformClick()
+        Dim r = CType(OpenList().add(0), view.exmanager)
+        Assert.Equal({"Lunch, client", "100,5", "Business"}, {r.description, r.oStart, r.type})
+        Assert.Equal({42.5, 0.5, 21.25}, {r.distance, r.rate, r.amount})
+    End Sub
+
+    <Fact>
+    Public Sub AddNew_SaveWithAFigureThatIsNotANumber_KeepsTheFormOpenUntilItIsMended()
+        Dim list = OpenList()
+        Answer(Sub(f)
+                   CType(f, mileage).txtamount.Text = "1..2"
+                   f.BeginInvoke(New Action(AddressOf CType(f, mileage).MenuItem1.PerformClick))
+               End Sub,
+               Reply(DialogResult.OK),
+               Sub(f)
+                   CType(f, mileage).txtamount.Text = "1.2"
+                   CType(f, mileage).MenuItem1.PerformClick()
+               End Sub)
+        list.mnuadd.PerformClick()
+        Assert.Equal({"Please enter valid numbers for distance, rate and amount."}, Messages)
+        Assert.Equal(1.2, CType(list.add(0), view.exmanager).amount)
+    End Sub
+
+    <Fact>
     Public Sub AddNew_Cancel_StoresNothing_AndEmptyFiguresAreSavedAsZero()
         Dim list = OpenList()
         Answer(Sub(f) CType(f, mileage).MenuItem2.PerformClick())
