@@ -186,8 +186,9 @@ Public Class export
                 ' Records marked "d" are skipped.
                 If Not widget.mod_char = "d" Then
                     ' Rate and amount always get two decimals, e.g. 0.5 -> "0.50" and 12 ->
-                    ' "12.00". Distance uses default formatting.
-                    textline = CsvField(widget.type) + "," + widget.dates + "," + CsvField(widget.description) + "," + widget.oStart + "," + widget.oFinish + "," + widget.distance.ToString + "," + Format((widget.rate), "#0.00") + "," + Format((widget.amount), "#0.00")
+                    ' "12.00". Distance uses default formatting. A field holding a comma, such as a
+                    ' figure in a culture that writes decimals with one, is quoted.
+                    textline = CsvField(widget.type) + "," + widget.dates + "," + CsvField(widget.description) + "," + CsvField(widget.oStart) + "," + CsvField(widget.oFinish) + "," + CsvField(widget.distance.ToString) + "," + CsvField(Format((widget.rate), "#0.00")) + "," + CsvField(Format((widget.amount), "#0.00"))
                     strmWriter.WriteLine(textline)
                 End If
             Next

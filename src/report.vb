@@ -413,15 +413,15 @@ Public Class report
                             tab = 0
                             tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                             If CheckBox2.Checked Then
-                                tempString = tempString & extemp.oStart & "," & extemp.oFinish & ","
+                                tempString = tempString & CsvField(extemp.oStart) & "," & CsvField(extemp.oFinish) & ","
                             End If
                             If CheckBox1.Checked Then
                                 ' Rate is printed with three decimals and amount with two;
                                 ' distance uses its default ToString. Every row ends with a comma,
                                 ' which leaves an empty last column.
-                                tempString = tempString & extemp.distance.ToString & "," & Format(extemp.rate, "#0.000") & ","
+                                tempString = tempString & CsvField(extemp.distance.ToString) & "," & CsvField(Format(extemp.rate, "#0.000")) & ","
                             End If
-                            tempString = tempString & Format(extemp.amount, "#0.00") & ","
+                            tempString = tempString & CsvField(Format(extemp.amount, "#0.00")) & ","
                             ' The total adds the unrounded amounts, so it can differ from the sum
                             ' of the printed values. For example, three amounts of 0.333 each
                             ' print as 0.33, but the total prints as 1.00.
@@ -437,12 +437,12 @@ Public Class report
                                 tab = 0
                                 tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                                 If CheckBox2.Checked Then
-                                    tempString = tempString & extemp.oStart & "," & extemp.oFinish & ","
+                                    tempString = tempString & CsvField(extemp.oStart) & "," & CsvField(extemp.oFinish) & ","
                                 End If
                                 If CheckBox1.Checked Then
-                                    tempString = tempString & extemp.distance.ToString & "," & Format(extemp.rate, "#0.000") & ","
+                                    tempString = tempString & CsvField(extemp.distance.ToString) & "," & CsvField(Format(extemp.rate, "#0.000")) & ","
                                 End If
-                                tempString = tempString & Format(extemp.amount, "#0.00") & ","
+                                tempString = tempString & CsvField(Format(extemp.amount, "#0.00")) & ","
                                 grandTotal = grandTotal + extemp.amount
                                 Writer.WriteLine(tempString)
                                 tempString = ""
@@ -454,12 +454,12 @@ Public Class report
                             tab = 0
                             tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                             If CheckBox2.Checked Then
-                                tempString = tempString & extemp.oStart & "," & extemp.oFinish & ","
+                                tempString = tempString & CsvField(extemp.oStart) & "," & CsvField(extemp.oFinish) & ","
                             End If
                             If CheckBox1.Checked Then
-                                tempString = tempString & extemp.distance.ToString & "," & Format(extemp.rate, "#0.000") & ","
+                                tempString = tempString & CsvField(extemp.distance.ToString) & "," & CsvField(Format(extemp.rate, "#0.000")) & ","
                             End If
-                            tempString = tempString & Format(extemp.amount, "#0.00") & ","
+                            tempString = tempString & CsvField(Format(extemp.amount, "#0.00")) & ","
                             grandTotal = grandTotal + extemp.amount
                             Writer.WriteLine(tempString)
                             tempString = ""
@@ -474,12 +474,12 @@ Public Class report
                                 tab = 0
                                 tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                                 If CheckBox2.Checked Then
-                                    tempString = tempString & extemp.oStart & "," & extemp.oFinish & ","
+                                    tempString = tempString & CsvField(extemp.oStart) & "," & CsvField(extemp.oFinish) & ","
                                 End If
                                 If CheckBox1.Checked Then
-                                    tempString = tempString & extemp.distance.ToString & "," & Format(extemp.rate, "#0.000") & ","
+                                    tempString = tempString & CsvField(extemp.distance.ToString) & "," & CsvField(Format(extemp.rate, "#0.000")) & ","
                                 End If
-                                tempString = tempString & Format(extemp.amount, "#0.00") & ","
+                                tempString = tempString & CsvField(Format(extemp.amount, "#0.00")) & ","
                                 grandTotal = grandTotal + extemp.amount
                                 Writer.WriteLine(tempString)
                                 tempString = ""
@@ -490,12 +490,12 @@ Public Class report
                             tab = 0
                             tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                             If CheckBox2.Checked Then
-                                tempString = tempString & extemp.oStart & "," & extemp.oFinish & ","
+                                tempString = tempString & CsvField(extemp.oStart) & "," & CsvField(extemp.oFinish) & ","
                             End If
                             If CheckBox1.Checked Then
-                                tempString = tempString & extemp.distance.ToString & "," & Format(extemp.rate, "#0.000") & ","
+                                tempString = tempString & CsvField(extemp.distance.ToString) & "," & CsvField(Format(extemp.rate, "#0.000")) & ","
                             End If
-                            tempString = tempString & Format(extemp.amount, "#0.00") & ","
+                            tempString = tempString & CsvField(Format(extemp.amount, "#0.00")) & ","
                             grandTotal = grandTotal + extemp.amount
                             Writer.WriteLine(tempString)
                             tempString = ""
@@ -508,12 +508,12 @@ Public Class report
                                 tab = 0
                                 tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                                 If CheckBox2.Checked Then
-                                    tempString = tempString & extemp.oStart & "," & extemp.oFinish & ","
+                                    tempString = tempString & CsvField(extemp.oStart) & "," & CsvField(extemp.oFinish) & ","
                                 End If
                                 If CheckBox1.Checked Then
-                                    tempString = tempString & extemp.distance.ToString & "," & Format(extemp.rate, "#0.000") & ","
+                                    tempString = tempString & CsvField(extemp.distance.ToString) & "," & CsvField(Format(extemp.rate, "#0.000")) & ","
                                 End If
-                                tempString = tempString & Format(extemp.amount, "#0.00") & ","
+                                tempString = tempString & CsvField(Format(extemp.amount, "#0.00")) & ","
                                 grandTotal = grandTotal + extemp.amount
                                 Writer.WriteLine(tempString)
                                 tempString = ""
@@ -533,7 +533,7 @@ Public Class report
             If CheckBox1.Checked Then
                 tempString = tempString & ",,"
             End If
-            tempString = tempString & Format(grandTotal, "#0.00") & ","
+            tempString = tempString & CsvField(Format(grandTotal, "#0.00")) & ","
             Writer.WriteLine(tempString)
             Writer.Close()
             evoFile.Close()
