@@ -33,7 +33,7 @@ Public Class exportxl
     End Function
 
     ''' <summary>
-    ''' export_Load clears and refills this list, so a list assigned here is emptied too, because it
+    ''' exportxl_Load clears and refills this list, so a list assigned here is emptied too, because it
     ''' is the same object.
     ''' </summary>
     Public Property add() As ArrayList
@@ -53,7 +53,7 @@ Public Class exportxl
         End Try
     End Sub
 
-    Private Sub export_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub exportxl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim x As Integer
         Dim dbValue(10) As String
         Dim file As FileStream = Nothing

@@ -50,7 +50,7 @@ Public Class mileage
             index = Value
         End Set
     End Property
-    Private Sub expense_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub mileage_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Try
             ' Hides the soft input panel before the form goes away.
             InputPanel2.Enabled = False
@@ -121,7 +121,7 @@ Public Class mileage
         frm.b()
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub mileage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim ind, leftm, vspace As Integer
         ind = 2
         vspace = 3
@@ -601,7 +601,7 @@ Public Class mileage
     End Sub
 
 
-    Private Sub txtamount_GotFocus1(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtamount.GotFocus
+    Private Sub txtamount_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtamount.GotFocus
         If InputPanel2.Enabled = True Then
 
         Else
@@ -609,7 +609,7 @@ Public Class mileage
         End If
     End Sub
 
-    Private Sub txtdesc_GotFocus1(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdesc.GotFocus
+    Private Sub txtdesc_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdesc.GotFocus
         If InputPanel2.Enabled = True Then
 
         Else
@@ -630,7 +630,7 @@ Public Class mileage
         End If
     End Sub
 
-    Private Sub oFinish_GotFocus1(ByVal sender As Object, ByVal e As System.EventArgs) Handles oFinish.GotFocus
+    Private Sub oFinish_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles oFinish.GotFocus
         If InputPanel2.Enabled = True Then
 
         Else

@@ -327,7 +327,7 @@ Public Class pref
     ''' Text boxes raise the input panel and combo boxes lower it, so the keyboard only shows for
     ''' typed fields.
     ''' </summary>
-    Private Sub rateBox_GotFocus1(ByVal sender As Object, ByVal e As System.EventArgs) Handles rateBox.GotFocus
+    Private Sub rateBox_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles rateBox.GotFocus
         If InputPanel1.Enabled Then
 
         Else
@@ -335,7 +335,7 @@ Public Class pref
         End If
     End Sub
 
-    Private Sub readingBox_GotFocus1(ByVal sender As Object, ByVal e As System.EventArgs) Handles readingBox.GotFocus
+    Private Sub readingBox_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles readingBox.GotFocus
         If InputPanel1.Enabled Then
 
         Else

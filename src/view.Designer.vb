@@ -72,7 +72,7 @@ Partial Class view
     Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
-    Friend WithEvents Perference As System.Windows.Forms.MenuItem
+    Friend WithEvents mnutools As System.Windows.Forms.MenuItem
     Friend WithEvents Sort As System.Windows.Forms.MenuItem
     Friend WithEvents Setting As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
@@ -102,7 +102,7 @@ Partial Class view
         Me.mnudelete = New System.Windows.Forms.MenuItem
         Me.MenuItem55 = New System.Windows.Forms.MenuItem
         Me.MenuItem56 = New System.Windows.Forms.MenuItem
-        Me.Perference = New System.Windows.Forms.MenuItem
+        Me.mnutools = New System.Windows.Forms.MenuItem
         Me.Sort = New System.Windows.Forms.MenuItem
         Me.MenuItem7 = New System.Windows.Forms.MenuItem
         Me.MenuItem8 = New System.Windows.Forms.MenuItem
@@ -238,7 +238,7 @@ Partial Class view
         'MainMenu1
         '
         Me.MainMenu1.MenuItems.Add(Me.mnufile)
-        Me.MainMenu1.MenuItems.Add(Me.Perference)
+        Me.MainMenu1.MenuItems.Add(Me.mnutools)
         '
         'mnufile
         '
@@ -277,19 +277,19 @@ Partial Class view
         '
         Me.MenuItem56.Text = "Generate Report"
         '
-        'Perference
+        'mnutools
         '
-        Me.Perference.MenuItems.Add(Me.Sort)
-        Me.Perference.MenuItems.Add(Me.MenuItem37)
-        Me.Perference.MenuItems.Add(Me.MenuItem40)
-        Me.Perference.MenuItems.Add(Me.Setting)
-        Me.Perference.MenuItems.Add(Me.MenuItem41)
-        Me.Perference.MenuItems.Add(Me.MenuItem49)
-        Me.Perference.MenuItems.Add(Me.MenuItem50)
-        Me.Perference.MenuItems.Add(Me.MenuItem53)
-        Me.Perference.MenuItems.Add(Me.MenuItem54)
-        Me.Perference.MenuItems.Add(Me.MenuItem43)
-        Me.Perference.Text = "Tools"
+        Me.mnutools.MenuItems.Add(Me.Sort)
+        Me.mnutools.MenuItems.Add(Me.MenuItem37)
+        Me.mnutools.MenuItems.Add(Me.MenuItem40)
+        Me.mnutools.MenuItems.Add(Me.Setting)
+        Me.mnutools.MenuItems.Add(Me.MenuItem41)
+        Me.mnutools.MenuItems.Add(Me.MenuItem49)
+        Me.mnutools.MenuItems.Add(Me.MenuItem50)
+        Me.mnutools.MenuItems.Add(Me.MenuItem53)
+        Me.mnutools.MenuItems.Add(Me.MenuItem54)
+        Me.mnutools.MenuItems.Add(Me.MenuItem43)
+        Me.mnutools.Text = "Tools"
         '
         'Sort
         '

@@ -199,7 +199,7 @@ Public Class view
         End If
     End Sub
 
-    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuadd.Click
+    Private Sub mnuadd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuadd.Click
         Dim frm As New mileage
         frm.modification = "n"  ''new add
         frm.frmobject = Me
@@ -208,7 +208,7 @@ Public Class view
         save()
     End Sub
 
-    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuedit.Click
+    Private Sub mnuedit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuedit.Click
         If ListView1.SelectedIndices.Count > 0 Then
             Dim frm As New mileage
             Dim h As Integer
@@ -546,7 +546,7 @@ Public Class view
 
 #End Region
 
-    Private Sub MenuItem3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
+    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         Dim frm As New mileage
         frm.modification = "n"
         frm.frmobject = Me
@@ -554,7 +554,7 @@ Public Class view
         save()
     End Sub
 
-    Private Sub MenuItem2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         If ListView1.SelectedIndices.Count > 0 Then
             Dim frm As New mileage
             Try
@@ -973,7 +973,7 @@ Public Class view
         ok2.Visible = False
         Panel1.Visible = False
         mnufile.Enabled = True
-        Perference.Enabled = True
+        mnutools.Enabled = True
         FilterByDate(dtpfrom.Text, dtpto.Text)
     End Sub
 
@@ -987,20 +987,20 @@ Public Class view
         cancel2.Visible = False
         Panel1.Visible = False
         mnufile.Enabled = True
-        Perference.Enabled = True
+        mnutools.Enabled = True
     End Sub
 
     Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
         ' File and Tools stay disabled while a filter panel is open; its OK or Cancel turns them
         ' back on.
         mnufile.Enabled = False
-        Perference.Enabled = False
+        mnutools.Enabled = False
         Panel1.Visible = True
     End Sub
 
     Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem10.Click
         mnufile.Enabled = False
-        Perference.Enabled = False
+        mnutools.Enabled = False
         Panel2.Visible = True
         InputPanel1.Enabled = True
         txtfrom.Text = ""
@@ -1033,7 +1033,7 @@ Public Class view
                 Panel2.Visible = False
                 InputPanel1.Enabled = False
                 mnufile.Enabled = True
-                Perference.Enabled = True
+                mnutools.Enabled = True
             Catch ex As InvalidCastException
                 MsgBox("Please enter proper values for Amount range.", MsgBoxStyle.Critical)
 
@@ -1053,10 +1053,10 @@ Public Class view
         InputPanel1.Enabled = False
         Panel2.Visible = False
         mnufile.Enabled = True
-        Perference.Enabled = True
+        mnutools.Enabled = True
     End Sub
 
-    Private Sub MenuItem6_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
+    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
         If ListView1.SelectedIndices.Count > 0 Then
             Dim frm As New Viewdetail
             frm.frmobject = Me
