@@ -25,9 +25,9 @@ Partial Public Class Viewdetail
         WebBrowser1.Height = Me.ClientSize.Height
         ' Needs frmobject set to the list form with one row selected there, since
         ' SelectedIndices(0) fails when nothing is selected. The selected row maps through
-        ' vertical to an index into add.
+        ' vertical to an index into records.
         Dim index As view.verticalindex = CType(frm.vertical(frm.ListView1.SelectedIndices(0)), view.verticalindex)
-        Dim data As view.exmanager = CType(frm.add(index.index), view.exmanager)
+        Dim data As view.exmanager = CType(frm.records(index.index), view.exmanager)
         ' Rate shows three decimals and amount two, so 0.5 becomes "0.500" and 12 becomes "12.00".
         WebBrowser1.DocumentText = "<b>Mileage Details:</b><hr><p><b>Type:</b> " & Net.WebUtility.HtmlEncode(data.type) & "<p><b>Date:</b> " & data.dates & "<p><b>Reimbursement Rate:</b> " & Format(data.rate, "#0.000") & " " & data.cur & "<p><b>Distance:</b> " & data.distance & "<p><b>Amount:</b> " & Format(data.amount, "#0.00") & "<p><b>Odometer Start:</b> " & data.oStart & "<p><b>Odometer Finish:</b> " & data.oFinish & "<p><b>Description:</b> " & Net.WebUtility.HtmlEncode(data.description)
     End Sub

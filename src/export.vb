@@ -45,7 +45,7 @@ Public Class export
 
     Private arr As New ArrayList
 
-    Property add() As ArrayList
+    Property records() As ArrayList
         Get
             Return arr
         End Get
@@ -100,7 +100,7 @@ Public Class export
         End Try
         TextBox1.Text = "My Documents\MileageManager\MileageRecords.csv"
         Try
-            ' Load clears whatever list was assigned through add and refills it from the file.
+            ' Load clears whatever list was assigned through records and refills it from the file.
             arr.Clear()
             ' The record file "mmd" sits next to the executable. If it is missing, arr stays empty
             ' and export writes only the optional header.

@@ -36,7 +36,7 @@ Public Class exportxl
     ''' exportxl_Load clears and refills this list, so a list assigned here is emptied too, because it
     ''' is the same object.
     ''' </summary>
-    Public Property add() As ArrayList
+    Public Property records() As ArrayList
         Get
             Return arr
         End Get

@@ -31,7 +31,7 @@ Public Class mileage
     End Sub
 
     ''' <summary>
-    ''' The list form that owns the entries in add and vertical, and whose b() is called on close.
+    ''' The list form that owns the entries in records and vertical, and whose showAll() is called on close.
     ''' </summary>
     Public Property frmobject() As view
         Get
@@ -71,7 +71,7 @@ Public Class mileage
             End Try
             Try
                 ' Edit mode replaces the entry in place: RemoveAt then Insert at editind keeps its
-                ' position in frm.add. This relies on the stored id still matching the entry's
+                ' position in frm.records. This relies on the stored id still matching the entry's
                 ' index in the list.
                 If modification = "e" Then
                     Dim tr As New view.exmanager
@@ -87,8 +87,8 @@ Public Class mileage
                     tr.rate = CDbl(cFactor.Text)
                     tr.distance = CDbl(txtdistance.Text)
                     tr.cur = curCodes(dc)
-                    frm.add.RemoveAt(editind)
-                    frm.add.Insert(editind, tr)
+                    frm.records.RemoveAt(editind)
+                    frm.records.Insert(editind, tr)
                 Else
 
                     Dim tr As New view.exmanager
@@ -102,10 +102,10 @@ Public Class mileage
                     tr.distance = CDbl(txtdistance.Text)
                     tr.cur = curCodes(dc)
                     ' A new entry's id is the list count before Add, so the id equals its index in
-                    ' frm.add. The edit path above depends on that match.
-                    tr.id = frm.add.Count
+                    ' frm.records. The edit path above depends on that match.
+                    tr.id = frm.records.Count
                     tr.mod_char = CChar(modification)
-                    frm.add.Add(tr)
+                    frm.records.Add(tr)
                 End If
                 ' oFin keeps the highest odometer finish saved so far; a new entry starts its
                 ' odometer start from it.
@@ -118,7 +118,7 @@ Public Class mileage
 
             End Try
         End If
-        frm.b()
+        frm.showAll()
     End Sub
 
     Private Sub mileage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -276,9 +276,9 @@ Public Class mileage
             Dim eval1 As New view.exmanager
             Dim vind As New view.verticalindex
             ' Editing needs a selected ListView row. frm.vertical maps that row to the entry's
-            ' index in frm.add, so the row and list positions can differ.
+            ' index in frm.records, so the row and list positions can differ.
             vind = CType(frm.vertical.Item(frm.ListView1.SelectedIndices(0)), view.verticalindex)
-            eval1 = CType(frm.add.Item(vind.index), view.exmanager)
+            eval1 = CType(frm.records.Item(vind.index), view.exmanager)
             txtamount.Text = Format(eval1.amount, "#0.00")
             ' dates was stored as DateTimePicker1.Text in short format, so CDate must read it back
             ' with the same regional date format.
@@ -424,7 +424,7 @@ Public Class mileage
 
         ' Cancel
         savePressed = False
-        frm.b()
+        frm.showAll()
         Me.Close()
     End Sub
 
@@ -443,8 +443,8 @@ Public Class mileage
             txtamount.Text = "0.0"
         End If
         savePressed = True
-        ' frm.b() runs here and again in Closing, so it runs twice on Save or Cancel.
-        frm.b()
+        ' frm.showAll() runs here and again in Closing, so it runs twice on Save or Cancel.
+        frm.showAll()
         Me.Close()
     End Sub
 

@@ -43,7 +43,7 @@ Public Class pref
     Private fullAppPath As String = GetDirectoryName(fullAppName)
     Dim savePressed As Boolean
     ''' <summary>
-    ''' Unless frmobject replaces it, b() goes to a view created just for this form.
+    ''' Unless frmobject replaces it, showAll() goes to a view created just for this form.
     ''' </summary>
     Dim frm As New view
 
@@ -133,7 +133,7 @@ Public Class pref
 
             ' Runs after Module2 and the file hold the new values. The call in MenuItem1_Click
             ' runs before Close, so it runs before them.
-            frm.b()
+            frm.showAll()
 
 
         End If
@@ -617,7 +617,7 @@ Public Class pref
 
         ' Clearing savePressed before Close makes pref_Closing skip all saving.
         savePressed = False
-        frm.b()
+        frm.showAll()
         Me.Close()
 
     End Sub
@@ -654,7 +654,7 @@ Public Class pref
         End Try
 
         savePressed = True
-        frm.b()
+        frm.showAll()
         Me.Close()
 
     End Sub

@@ -57,7 +57,7 @@ Public Class report
     ''' Load calls arr.Clear() on this same list object. A list handed in through this property is
     ''' therefore emptied and refilled from the file when the form loads.
     ''' </summary>
-    Public Property add() As ArrayList
+    Public Property records() As ArrayList
         Get
             Return arr
         End Get

@@ -5,7 +5,7 @@ Imports System.IO
 Imports System.Reflection
 
 ''' <summary>
-''' Main list form. It owns add, the records, and vertical, the map from list rows to records. The
+''' Main list form. It owns records, the trips, and vertical, the map from list rows to records. The
 ''' dialogs it opens reach it through frmobject.
 ''' </summary>
 Public Class view
@@ -28,7 +28,7 @@ Public Class view
     ''' </summary>
     Private arr As New ArrayList
     ''' <summary>
-    ''' One trip record as held in add and in mmd. This form acts on mod_char only when it is "d".
+    ''' One trip record as held in records and in mmd. This form acts on mod_char only when it is "d".
     ''' </summary>
     Public Structure exmanager
         Dim mod_char As Char '-addition, e-changed, d-deleted
@@ -44,7 +44,7 @@ Public Class view
         Dim cur As String
     End Structure
     ''' <summary>
-    ''' A position in add; see vertical.
+    ''' A position in records; see vertical.
     ''' </summary>
     Public Structure verticalindex
         Dim index As Integer
@@ -91,7 +91,7 @@ Public Class view
     End Function
 
     ''' <summary>
-    ''' Row i of ListView1 shows add(vertical(i).index). Every routine that fills the list rebuilds
+    ''' Row i of ListView1 shows records(vertical(i).index). Every routine that fills the list rebuilds
     ''' this map in step with it, and the sorts reorder it in place.
     ''' </summary>
     Public Property vertical() As ArrayList ''gets the array that saves the verticalindex index of each submitted record. used for pointing an item in the listview to the arr arraylist's element
@@ -103,7 +103,7 @@ Public Class view
         End Set
     End Property
 
-    Public Property add() As ArrayList ''gets the arraylist that contains all the submitted records.
+    Public Property records() As ArrayList ''gets the arraylist that contains all the submitted records.
         Get
             Return arr
         End Get
@@ -116,7 +116,7 @@ Public Class view
     ''' Rebuilds the full list without deleted records, then applies the active sort and sets the
     ''' menu state.
     ''' </summary>
-    Public Sub b() ''shows all submitted records
+    Public Sub showAll() ''shows all submitted records
         Dim i As Integer
         Dim r As exmanager
         Dim temp As ListViewItem
@@ -124,9 +124,9 @@ Public Class view
 
         ListView1.Items.Clear()     ''adds new records into listview
         vertical.Clear()
-        For i = 0 To add.Count - 1
+        For i = 0 To records.Count - 1
             r = New exmanager()
-            r = CType(add.Item(i), exmanager)
+            r = CType(records.Item(i), exmanager)
             If r.mod_char = "d" Then
                 '' do nothing
             Else
@@ -231,20 +231,20 @@ Public Class view
                 Dim index As verticalindex
                 rec = New exmanager
                 index = New verticalindex
-                ' A list row maps to add through vertical, not directly, because filters skip
+                ' A list row maps to records through vertical, not directly, because filters skip
                 ' records and sorts reorder rows.
                 index = vertical.Item(ListView1.SelectedIndices(0))
-                rec = add.Item(index.index)
-                ' Records are never taken out of add or the file here. "d" hides them from every
+                rec = records.Item(index.index)
+                ' Trips are never taken out of records or the file here. "d" hides them from every
                 ' listing and from the total.
                 rec.mod_char = "d" ''marks record modification as deleted
                 ' exmanager is a Structure, so rec is a copy and changing mod_char on it leaves
-                ' add untouched. Removing and reinserting at the same index stores the changed
+                ' records untouched. Removing and reinserting at the same index stores the changed
                 ' copy and keeps every other record at its position, which the indexes in vertical
                 ' rely on.
-                add.RemoveAt(index.index)    ''dosent remove the record..just for consistancy in showing all the records
-                add.Insert(index.index, rec)    ''marked deleted record put back in the arraylist
-                b()
+                records.RemoveAt(index.index)    ''dosent remove the record..just for consistancy in showing all the records
+                records.Insert(index.index, rec)    ''marked deleted record put back in the arraylist
+                showAll()
                 save()
             End If
         Else
@@ -253,7 +253,7 @@ Public Class view
     End Sub
 
     ''' <summary>
-    ''' Loads mmd into add, replacing what it held, and shows it.
+    ''' Loads mmd into records, replacing what it held, and shows it.
     ''' </summary>
     Public Sub showfile() ''loads the storage file into the arraylist. used to load records when program is restarted
         Dim i As Integer
@@ -262,11 +262,11 @@ Public Class view
         Dim fs1 As FileStream = Nothing
         Try
 
-            add.Clear()
+            records.Clear()
             If System.IO.File.Exists(fullAppPath + "/mmd") Then
                 fs1 = New FileStream(fullAppPath + "/mmd", FileMode.Open, FileAccess.Read)
             Else
-                ' On first run an empty file is created and the Sub returns before b(). The list,
+                ' On first run an empty file is created and the Sub returns before showAll(). The list,
                 ' label and the edit menus then keep their designer state, with the edit menus
                 ' disabled.
                 fs1 = New FileStream(fullAppPath + "/mmd", FileMode.Create)
@@ -309,13 +309,13 @@ Public Class view
                 r.cur = s(8)
                 r.distance = Double.Parse(s(9), CultureInfo.InvariantCulture)
                 r.rate = Double.Parse(s(10), CultureInfo.InvariantCulture)
-                add.Add(r)
+                records.Add(r)
                 ' i is reset only here, after each record, so every line fills s from 0.
                 i = 0
             End While
             sr1.Close()
             fs1.Close()
-            b()
+            showAll()
         Catch obj As ArgumentOutOfRangeException
             ' Closed here too, or save could not reopen mmd to write it.
             fs1.Close()
@@ -340,9 +340,9 @@ Public Class view
             Dim r As exmanager
             Dim sr2 As New StreamWriter(CType(fs2, Stream))
             Dim ln As String
-            For i = 0 To add.Count - 1
+            For i = 0 To records.Count - 1
                 r = New exmanager()
-                r = CType(add.Item(i), exmanager)
+                r = CType(records.Item(i), exmanager)
                 ln = ""
                 ' The leading space is the character showfile's sr1.Read swallows. Field order
                 ' must match the s() indexes in showfile: 0 mod_char, 1 id, 2 dates, 3 amount, 4
@@ -584,11 +584,11 @@ Public Class view
                 ' As in mnudelete_Click, the changed struct copy must be put back at the same
                 ' position.
                 index1 = vertical.Item(ListView1.SelectedIndices(0))
-                rec = add.Item(index1.index)
+                rec = records.Item(index1.index)
                 rec.mod_char = "d"
-                add.RemoveAt(index1.index)
-                add.Insert(index1.index, rec)
-                b()
+                records.RemoveAt(index1.index)
+                records.Insert(index1.index, rec)
+                showAll()
                 save()
             End If
         Else
@@ -616,9 +616,9 @@ Public Class view
             If d1.CompareTo(d2) <= 0 Then
                 vertical.Clear()
                 ListView1.Items.Clear()     ''adds new records into listview
-                For i = 0 To add.Count - 1
+                For i = 0 To records.Count - 1
                     r = New exmanager()
-                    r = CType(add.Item(i), exmanager)
+                    r = CType(records.Item(i), exmanager)
                     d3 = CType(r.dates, Date)
                     If Not (r.mod_char = "d") And d1.CompareTo(d3) <= 0 And d2.CompareTo(d3) >= 0 Then
                         index = New verticalindex
@@ -690,9 +690,9 @@ Public Class view
             If from <= txtto Then
                 vertical.Clear()
                 ListView1.Items.Clear()     ''adds new records into listview
-                For i = 0 To add.Count - 1
+                For i = 0 To records.Count - 1
                     r = New exmanager()
-                    r = CType(add.Item(i), exmanager)
+                    r = CType(records.Item(i), exmanager)
                     If Not (r.mod_char = "d") And from <= r.amount And r.amount <= txtto Then
                         index = New verticalindex
                         index.index = i
@@ -777,7 +777,7 @@ Public Class view
             ' redrawn.
             For i As Integer = 0 To vertical1.Count - 2
                 r = New exmanager()
-                r = CType(add.Item(CType(vertical1.Item(i), verticalindex).index), exmanager)
+                r = CType(records.Item(CType(vertical1.Item(i), verticalindex).index), exmanager)
                 ' min is held as text but compared through CDbl, so the order is numeric, not
                 ' alphabetical.
                 min = CStr(r.amount)
@@ -786,7 +786,7 @@ Public Class view
                     rec = New exmanager()
                     ver2 = New verticalindex
                     ver2 = CType(vertical1.Item(j), verticalindex)
-                    rec = CType(add.Item(ver2.index), exmanager)
+                    rec = CType(records.Item(ver2.index), exmanager)
                     If CDbl(min) > CDbl(rec.amount) Then
                         m = j
                         min = rec.amount
@@ -796,13 +796,13 @@ Public Class view
                 vertical1.Item(i) = vertical1.Item(m)
                 vertical1.Item(m) = ver1
             Next i
-            '' load the values in add arraylist in vertical arraylist
+            '' load the values in records arraylist in vertical arraylist
 
             For x As Integer = 0 To vertical1.Count - 1
                 r2 = New exmanager()
                 ver3 = New verticalindex
                 ver3 = CType(vertical1.Item(x), verticalindex)
-                r2 = CType(add.Item(ver3.index), exmanager)
+                r2 = CType(records.Item(ver3.index), exmanager)
                 temp = New ListViewItem()
                 temp.SubItems.Add(r2.dates)
                 temp.SubItems.Add(Format(r2.amount, "#0.00"))
@@ -847,14 +847,14 @@ Public Class view
             ' Same selection sort as ascend, with the comparison reversed.
             For i As Integer = 0 To vertical1.Count - 2
                 r = New exmanager()
-                r = CType(add.Item(CType(vertical1.Item(i), verticalindex).index), exmanager)
+                r = CType(records.Item(CType(vertical1.Item(i), verticalindex).index), exmanager)
                 max = CStr(r.amount)
                 m = i
                 For j As Integer = i + 1 To vertical1.Count - 1
                     rec = New exmanager()
                     ver2 = New verticalindex
                     ver2 = CType(vertical1.Item(j), verticalindex)
-                    rec = CType(add.Item(ver2.index), exmanager)
+                    rec = CType(records.Item(ver2.index), exmanager)
                     If CDbl(max) < CDbl(rec.amount) Then
                         m = j
                         max = rec.amount
@@ -864,13 +864,13 @@ Public Class view
                 vertical1.Item(i) = vertical1.Item(m)
                 vertical1.Item(m) = ver1
             Next i
-            '' load the values in add arraylist in vertical arraylist
+            '' load the values in records arraylist in vertical arraylist
 
             For x As Integer = 0 To vertical1.Count - 1
                 r2 = New exmanager()
                 ver3 = New verticalindex
                 ver3 = CType(vertical1.Item(x), verticalindex)
-                r2 = CType(add.Item(ver3.index), exmanager)
+                r2 = CType(records.Item(ver3.index), exmanager)
                 temp = New ListViewItem()
                 temp.SubItems.Add(r2.dates)
                 temp.SubItems.Add(Format(r2.amount, "#0.00"))
@@ -932,7 +932,7 @@ Public Class view
             r = New exmanager()
             ver2 = New verticalindex
             ver2 = CType(vertical.Item(i), verticalindex)
-            r = CType(add.Item(ver2.index), exmanager)
+            r = CType(records.Item(ver2.index), exmanager)
             If Not (r.mod_char = "d") Then
                 SumTemp = SumTemp + r.amount
             End If
@@ -1010,7 +1010,7 @@ Public Class view
 
     Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
         Label1.Text = "Showing: All"
-        b()
+        showAll()
     End Sub
 
     Private Sub oka1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles oka1.MouseDown
@@ -1099,7 +1099,7 @@ Public Class view
             ' Same selection sort as ascend, keyed on date.
             For i As Integer = 0 To vertical1.Count - 2
                 r = New exmanager()
-                r = CType(add.Item(CType(vertical1.Item(i), verticalindex).index), exmanager)
+                r = CType(records.Item(CType(vertical1.Item(i), verticalindex).index), exmanager)
                 min = r.dates
                 m = i
                 For j As Integer = i + 1 To vertical1.Count - 1
@@ -1107,7 +1107,7 @@ Public Class view
                     ver2 = New verticalindex
                     ver2 = CType(vertical1.Item(j), verticalindex)
 
-                    rec = CType(add.Item(ver2.index), exmanager)
+                    rec = CType(records.Item(ver2.index), exmanager)
                     ' Dates are stored as text and parsed on every comparison. Each r.dates must
                     ' therefore read as a Date under the device culture, and the order is by date,
                     ' not by text.
@@ -1120,13 +1120,13 @@ Public Class view
                 vertical1.Item(i) = vertical1.Item(m)
                 vertical1.Item(m) = ver1
             Next i
-            '' load the values in add arraylist in vertical arraylist
+            '' load the values in records arraylist in vertical arraylist
 
             For x As Integer = 0 To vertical1.Count - 1
                 r2 = New exmanager()
                 ver3 = New verticalindex
                 ver3 = CType(vertical1.Item(x), verticalindex)
-                r2 = CType(add.Item(ver3.index), exmanager)
+                r2 = CType(records.Item(ver3.index), exmanager)
                 temp = New ListViewItem()
                 temp.SubItems.Add(r2.dates)
                 temp.SubItems.Add(Format(r2.amount, "#0.00"))
@@ -1170,14 +1170,14 @@ Public Class view
             ListView1.Items.Clear()
             For i As Integer = 0 To vertical1.Count - 2
                 r = New exmanager()
-                r = CType(add.Item(CType(vertical1.Item(i), verticalindex).index), exmanager)
+                r = CType(records.Item(CType(vertical1.Item(i), verticalindex).index), exmanager)
                 max = r.dates
                 m = i
                 For j As Integer = i + 1 To vertical1.Count - 1
                     rec = New exmanager()
                     ver2 = New verticalindex
                     ver2 = CType(vertical1.Item(j), verticalindex)
-                    rec = CType(add.Item(ver2.index), exmanager)
+                    rec = CType(records.Item(ver2.index), exmanager)
                     If Date.Compare(CType(max, Date), CType(rec.dates, Date)) < 0 Then
                         m = j
                         max = rec.dates
@@ -1187,13 +1187,13 @@ Public Class view
                 vertical1.Item(i) = vertical1.Item(m)
                 vertical1.Item(m) = ver1
             Next i
-            '' load the values in add arraylist in vertical arraylist
+            '' load the values in records arraylist in vertical arraylist
 
             For x As Integer = 0 To vertical1.Count - 1
                 r2 = New exmanager()
                 ver3 = New verticalindex
                 ver3 = CType(vertical1.Item(x), verticalindex)
-                r2 = CType(add.Item(ver3.index), exmanager)
+                r2 = CType(records.Item(ver3.index), exmanager)
                 temp = New ListViewItem()
                 temp.SubItems.Add(r2.dates)
                 temp.SubItems.Add(Format(r2.amount, "#0.00"))
@@ -1291,9 +1291,9 @@ Public Class view
 
             vertical.Clear()
             ListView1.Items.Clear()     ''adds new records into listview
-            For i = 0 To add.Count - 1
+            For i = 0 To records.Count - 1
                 r = New exmanager()
-                r = CType(add.Item(i), exmanager)
+                r = CType(records.Item(i), exmanager)
                 If Not (r.mod_char = "d") And type = r.type Then
                     index = New verticalindex
                     index.index = i
@@ -1383,12 +1383,12 @@ Public Class view
         Dim R As Integer
         R = MessageBox.Show("All records will be deleted! Are you sure you want to delete the database?", "MileageManager", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If R = DialogResult.Yes Then
-            ' Empties mmd in place; Truncate needs the file to exist. add and the list are cleared
+            ' Empties mmd in place; Truncate needs the file to exist. records and the list are cleared
             ' to match, so no save follows. Button2 makes No the default.
             Dim fs4 As New FileStream(fullAppPath + "/mmd", FileMode.Truncate)
             fs4.Close()
-            add.Clear()
-            b()
+            records.Clear()
+            showAll()
         End If
     End Sub
 

@@ -26,7 +26,7 @@ Public Class ListTests
         list.ListView1.Items(0).Selected = True
         Answer(Reply(DialogResult.Yes))
         list.mnudelete.PerformClick()
-        Assert.Equal("d", CType(list.add(2), view.exmanager).mod_char)
+        Assert.Equal("d", CType(list.records(2), view.exmanager).mod_char)
     End Sub
 
     <Fact>

@@ -30,7 +30,7 @@ Public Class TripTests
         Assert.Equal("100", start)
         Assert.Matches("^ n,0,[0-9/]+,21\.25,Client visit,100,142\.5,Business,EUR,42\.5,0\.500;\s*$", Stored("mmd"))
         Assert.Equal(1, list.ListView1.Items.Count)
-        Assert.Equal("EUR", CType(OpenList().add(0), view.exmanager).cur)
+        Assert.Equal("EUR", CType(OpenList().records(0), view.exmanager).cur)
     End Sub
 
     <Fact>
@@ -45,7 +45,7 @@ Public Class TripTests
                    trip.MenuItem1.PerformClick()
                End Sub)
         list.mnuadd.PerformClick()
-        Dim r = CType(OpenList().add(0), view.exmanager)
+        Dim r = CType(OpenList().records(0), view.exmanager)
         Assert.Equal({"Lunch, client", "100,5", "Business"}, {r.description, r.oStart, r.type})
         Assert.Equal({42.5, 0.5, 21.25}, {r.distance, r.rate, r.amount})
     End Sub
@@ -64,7 +64,7 @@ Public Class TripTests
                End Sub)
         list.mnuadd.PerformClick()
         Assert.Equal({"Please enter valid numbers for distance, rate and amount."}, Messages)
-        Assert.Equal(1.2, CType(list.add(0), view.exmanager).amount)
+        Assert.Equal(1.2, CType(list.records(0), view.exmanager).amount)
     End Sub
 
     <Fact>
@@ -72,7 +72,7 @@ Public Class TripTests
         Dim list = OpenList()
         Answer(Sub(f) CType(f, mileage).MenuItem2.PerformClick())
         list.MenuItem3.PerformClick()
-        Assert.Equal(0, list.add.Count)
+        Assert.Equal(0, list.records.Count)
 
         Answer(Sub(f)
                    Dim trip = CType(f, mileage)
@@ -80,7 +80,7 @@ Public Class TripTests
                    trip.MenuItem1.PerformClick()
                End Sub)
         list.mnuadd.PerformClick()
-        Dim r = CType(list.add(0), view.exmanager)
+        Dim r = CType(list.records(0), view.exmanager)
         Assert.Equal({0.0, 0.0, 0.0}, {r.distance, r.rate, r.amount})
     End Sub
 
