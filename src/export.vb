@@ -30,16 +30,16 @@ Public Class export
         Dim lpThreadAttributes As IntPtr
         Dim lpEnvironment As IntPtr
         Dim lpCurrentDir As IntPtr
-        Dim startUpInfo(128) As Byte
+        Dim si(128) As Byte
 
-        Dim procInfo As New ProcessInfo()
+        Dim pi As New ProcessInfo()
 
         ' Opens the help viewer at the "export" anchor of the help file.
         rslt = CreateProcess("\Windows\PegHelp.exe", _
           "MileageManager.htm#export", lpProcessAttributes, _
           lpThreadAttributes, 0, 0, _
           lpEnvironment, lpCurrentDir, _
-          startUpInfo, procInfo)
+          si, pi)
 
     End Function
 
@@ -64,7 +64,7 @@ Public Class export
         Dim i As Integer
         ' Holds fields 0 to 10 of one record. A line with more than 11 fields throws, which the
         ' general Catch reports.
-        Dim adder(10) As String
+        Dim fields(10) As String
         Dim strmObj As FileStream = Nothing
         help1.Left = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 30
         help2.Left = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Size.Width - 30
@@ -111,7 +111,7 @@ Public Class export
                 Exit Sub
             End If
             Dim strmRead As New StreamReader(strmObj)
-            Dim row As Integer = 0
+            Dim fieldIndex As Integer = 0
             Dim txtline As String
             ' Read consumes one character before each ReadLine, so that character never reaches
             ' the parser; -1 from Read ends the loop at end of file.
@@ -123,31 +123,31 @@ Public Class export
                     ' is shown below.
                     Do While txtline.Length > 0
                         If txtline.IndexOf(",") = -1 Then
-                            adder(row) = txtline.Substring(0, txtline.IndexOf(";"))
+                            fields(fieldIndex) = txtline.Substring(0, txtline.IndexOf(";"))
                             txtline = txtline.Remove(0, txtline.IndexOf(";") + 1)
                         Else
-                            adder(row) = txtline.Substring(0, txtline.IndexOf(","))
+                            fields(fieldIndex) = txtline.Substring(0, txtline.IndexOf(","))
                             If txtline.Length = 0 Then Exit Do
                             txtline = txtline.Remove(0, txtline.IndexOf(",") + 1)
                         End If
-                        row = row + 1
+                        fieldIndex = fieldIndex + 1
                     Loop
-                    Dim customer As New exmanager
+                    Dim trip As New exmanager
                     ' Fields by position: 0 mod_char, 1 id, 2 date, 3 amount, 4 description, 5
                     ' oStart, 6 oFinish, 7 type, 9 distance, 10 rate.
-                    customer.id = CInt(adder(1))
-                    customer.mod_char = CChar(adder(0))
-                    customer.amount = Double.Parse(adder(3), CultureInfo.InvariantCulture)
-                    customer.dates = adder(2)
-                    customer.description = FromRecordText(adder(4))
-                    customer.oStart = FromRecordText(adder(5))
-                    customer.oFinish = FromRecordText(adder(6))
-                    customer.type = FromRecordText(adder(7))
-                    customer.distance = Double.Parse(adder(9), CultureInfo.InvariantCulture)
-                    customer.rate = Double.Parse(adder(10), CultureInfo.InvariantCulture)
-                    arr.Add(customer)
+                    trip.id = CInt(fields(1))
+                    trip.mod_char = CChar(fields(0))
+                    trip.amount = Double.Parse(fields(3), CultureInfo.InvariantCulture)
+                    trip.dates = fields(2)
+                    trip.description = FromRecordText(fields(4))
+                    trip.oStart = FromRecordText(fields(5))
+                    trip.oFinish = FromRecordText(fields(6))
+                    trip.type = FromRecordText(fields(7))
+                    trip.distance = Double.Parse(fields(9), CultureInfo.InvariantCulture)
+                    trip.rate = Double.Parse(fields(10), CultureInfo.InvariantCulture)
+                    arr.Add(trip)
                     ' Reset so the next record fills the array from index 0.
-                    row = 0
+                    fieldIndex = 0
                 Else
                     ' A blank line ends reading, so any records after it are not loaded.
                     Exit While
@@ -179,16 +179,16 @@ Public Class export
                 strmWriter.WriteLine("Type,Date,Trip Purpose,Odometer Start,Odometer Finish,Distance,Reimbursement Rate,Amount")
                 strmWriter.WriteLine("")
             End If
-            Dim widget As exmanager
+            Dim trip As exmanager
             For i As Integer = 0 To arr.Count - 1
                 textline = ""
-                widget = CType(arr(i), exmanager)
+                trip = CType(arr(i), exmanager)
                 ' Records marked "d" are skipped.
-                If Not widget.mod_char = "d" Then
+                If Not trip.mod_char = "d" Then
                     ' Rate and amount always get two decimals, e.g. 0.5 -> "0.50" and 12 ->
                     ' "12.00". Distance uses default formatting. A field holding a comma, such as a
                     ' figure in a culture that writes decimals with one, is quoted.
-                    textline = CsvField(widget.type) + "," + widget.dates + "," + CsvField(widget.description) + "," + CsvField(widget.oStart) + "," + CsvField(widget.oFinish) + "," + CsvField(widget.distance.ToString) + "," + CsvField(Format((widget.rate), "#0.00")) + "," + CsvField(Format((widget.amount), "#0.00"))
+                    textline = CsvField(trip.type) + "," + trip.dates + "," + CsvField(trip.description) + "," + CsvField(trip.oStart) + "," + CsvField(trip.oFinish) + "," + CsvField(trip.distance.ToString) + "," + CsvField(Format((trip.rate), "#0.00")) + "," + CsvField(Format((trip.amount), "#0.00"))
                     strmWriter.WriteLine(textline)
                 End If
             Next
@@ -220,31 +220,31 @@ Public Class export
     ''' </summary>
     Sub ascendDate()
         Try
-            Dim widgetCounter As Integer
-            Dim widgetCounter2 As Integer
+            Dim i As Integer
+            Dim j As Integer
             Dim temp As String
-            Dim highest As Integer = 0
-            Dim highestW As New exmanager
-            Dim WPointer As New exmanager
-            Dim pointer As New exmanager
-            For widgetCounter = 0 To arr.Count - 2
-                pointer = New exmanager
-                pointer = CType(arr(widgetCounter), exmanager)
-                temp = pointer.dates
-                highest = widgetCounter
-                For widgetCounter2 = widgetCounter + 1 To arr.Count - 1
-                    WPointer = New exmanager
-                    WPointer = CType(arr(widgetCounter2), exmanager)
+            Dim earliest As Integer = 0
+            Dim swap As New exmanager
+            Dim other As New exmanager
+            Dim current As New exmanager
+            For i = 0 To arr.Count - 2
+                current = New exmanager
+                current = CType(arr(i), exmanager)
+                temp = current.dates
+                earliest = i
+                For j = i + 1 To arr.Count - 1
+                    other = New exmanager
+                    other = CType(arr(j), exmanager)
                     ' CDate throws InvalidCastException on an unparsable date. That is not caught
                     ' here, so it reaches the menu handler's Catch.
-                    If CDate(temp) > CDate(WPointer.dates) Then
-                        highest = widgetCounter2
-                        temp = WPointer.dates
+                    If CDate(temp) > CDate(other.dates) Then
+                        earliest = j
+                        temp = other.dates
                     End If
                 Next
-                highestW = CType(arr(widgetCounter), exmanager)
-                arr(widgetCounter) = arr(highest)
-                arr(highest) = highestW
+                swap = CType(arr(i), exmanager)
+                arr(i) = arr(earliest)
+                arr(earliest) = swap
             Next
         Catch ex As InvalidOperationException
             MsgBox(ex.ToString)

@@ -26,10 +26,10 @@ Public Class exportxl
     Public Function clicked() As Integer
         Dim hWprocInfo As Integer
         Dim cmdLineString As String = "MileageManager.htm#export"
-        Dim commLine(128) As Byte
-        Dim PI As ProcessInfo = New ProcessInfo
+        Dim si(128) As Byte
+        Dim pi As ProcessInfo = New ProcessInfo
         hWprocInfo = CreateProcess("\Windows\PegHelp.exe", cmdLineString, IntPtr.Zero, _
-  IntPtr.Zero, 0, 0, IntPtr.Zero, IntPtr.Zero, commLine, PI)
+  IntPtr.Zero, 0, 0, IntPtr.Zero, IntPtr.Zero, si, pi)
     End Function
 
     ''' <summary>
@@ -55,7 +55,7 @@ Public Class exportxl
 
     Private Sub exportxl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim x As Integer
-        Dim dbValue(10) As String
+        Dim fields(10) As String
         Dim file As FileStream = Nothing
 
         ' Aligned to the screen width, not the form's client width. Resize reapplies the same
@@ -105,29 +105,29 @@ Public Class exportxl
                 MsgBox("No records found.", MsgBoxStyle.Information)
                 Exit Sub
             End If
-            Dim arrp As New StreamReader(file)
-            Dim serr As String
+            Dim reader As New StreamReader(file)
+            Dim line As String
             ' Stops at end of stream or at the first empty line, so any records after a blank line
             ' are never loaded.
-            While arrp.Read() <> -1
-                serr = arrp.ReadLine()
-                If serr = "" Then
+            While reader.Read() <> -1
+                line = reader.ReadLine()
+                If line = "" Then
                     Exit While
                 End If
-                ' Fields are comma-separated and the last one ends with ';'. For example, serr =
-                ' "c,7,3/1/2010,12.5,Lunch,100,142,Trip,x,42,0.5;" fills dbValue(0) to
-                ' dbValue(10). A final field without ';' makes Substring throw
+                ' Fields are comma-separated and the last one ends with ';'. For example, line =
+                ' "c,7,3/1/2010,12.5,Lunch,100,142,Trip,x,42,0.5;" fills fields(0) to
+                ' fields(10). A final field without ';' makes Substring throw
                 ' ArgumentOutOfRangeException, which the handler below reports.
-                While serr.Length > 0
-                    If serr.IndexOf(",") = -1 Then
-                        dbValue(x) = serr.Substring(0, serr.IndexOf(";"))
-                        serr = serr.Remove(0, serr.IndexOf(";") + 1)
+                While line.Length > 0
+                    If line.IndexOf(",") = -1 Then
+                        fields(x) = line.Substring(0, line.IndexOf(";"))
+                        line = line.Remove(0, line.IndexOf(";") + 1)
                     Else
-                        dbValue(x) = serr.Substring(0, serr.IndexOf(","))
-                        If serr.Length = 0 Then
+                        fields(x) = line.Substring(0, line.IndexOf(","))
+                        If line.Length = 0 Then
                             Exit While
                         End If
-                        serr = serr.Remove(0, serr.IndexOf(",") + 1)
+                        line = line.Remove(0, line.IndexOf(",") + 1)
                     End If
 
                     x = x + 1
@@ -137,22 +137,22 @@ Public Class exportxl
                 ' type, 9 distance, 10 rate. Field 8 is read but not stored. A conversion failure
                 ' or a twelfth field ends loading with a message, and the records already added
                 ' stay in arr.
-                Dim pMan As exmanager = New exmanager
-                pMan.id = CInt(dbValue(1))
-                pMan.mod_char = CChar(dbValue(0))
-                pMan.amount = Double.Parse(dbValue(3), CultureInfo.InvariantCulture)
-                pMan.dates = dbValue(2)
-                pMan.description = FromRecordText(dbValue(4))
-                pMan.oStart = FromRecordText(dbValue(5))
-                pMan.oFinish = FromRecordText(dbValue(6))
-                pMan.type = FromRecordText(dbValue(7))
-                pMan.distance = Double.Parse(dbValue(9), CultureInfo.InvariantCulture)
-                pMan.rate = Double.Parse(dbValue(10), CultureInfo.InvariantCulture)
-                arr.Add(pMan)
-                ' Reset so the next line fills dbValue from index 0 again.
+                Dim trip As exmanager = New exmanager
+                trip.id = CInt(fields(1))
+                trip.mod_char = CChar(fields(0))
+                trip.amount = Double.Parse(fields(3), CultureInfo.InvariantCulture)
+                trip.dates = fields(2)
+                trip.description = FromRecordText(fields(4))
+                trip.oStart = FromRecordText(fields(5))
+                trip.oFinish = FromRecordText(fields(6))
+                trip.type = FromRecordText(fields(7))
+                trip.distance = Double.Parse(fields(9), CultureInfo.InvariantCulture)
+                trip.rate = Double.Parse(fields(10), CultureInfo.InvariantCulture)
+                arr.Add(trip)
+                ' Reset so the next line fills fields from index 0 again.
                 x = 0
             End While
-            arrp.Close()
+            reader.Close()
             file.Close()
         Catch ex As ArgumentOutOfRangeException
             MsgBox(ex.ToString & "")
@@ -166,20 +166,20 @@ Public Class exportxl
 
     Public Sub startExporting()
         Dim file As FileStream
-        Dim file2 As FileStream
+        Dim template As FileStream
         Dim folder As String
         Dim fullAppPath As String
-        Dim td As String
-        Dim ce As String
-        Dim tf As String
-        Dim cf As String
-        Dim cloese As String = "</Data></Cell>"
-        Dim once As Boolean = False
+        Dim shadedText As String
+        Dim shadedNumber As String
+        Dim plainText As String
+        Dim plainNumber As String
+        Dim cellEnd As String = "</Data></Cell>"
+        Dim lastShaded As Boolean = False
 
-        td = "<Cell ss:StyleID=" & """" & "s22" & """" & "><Data ss:Type=" & """" & "String" & """" & ">"
-        ce = "<Cell ss:StyleID=" & """" & "s22" & """" & "><Data ss:Type=" & """" & "Number" & """" & ">"
-        tf = "<Cell><Data ss:Type=" & """" & "String" & """" & ">"
-        cf = "<Cell><Data ss:Type=" & """" & "Number" & """" & ">"
+        shadedText = "<Cell ss:StyleID=" & """" & "s22" & """" & "><Data ss:Type=" & """" & "String" & """" & ">"
+        shadedNumber = "<Cell ss:StyleID=" & """" & "s22" & """" & "><Data ss:Type=" & """" & "Number" & """" & ">"
+        plainText = "<Cell><Data ss:Type=" & """" & "String" & """" & ">"
+        plainNumber = "<Cell><Data ss:Type=" & """" & "Number" & """" & ">"
 
         folder = [Assembly].GetExecutingAssembly().Location
         fullAppPath = Path.GetDirectoryName(folder)
@@ -194,60 +194,60 @@ Public Class exportxl
         ' This open and the ascendDate call sit outside the Try, so their failures surface in
         ' MenuItem1_Click's handler. A missing template only fails here, after the target has
         ' already been emptied.
-        file2 = New FileStream(fullAppPath + "/tempp", FileMode.Open, FileAccess.Read)
+        template = New FileStream(fullAppPath + "/tempp", FileMode.Open, FileAccess.Read)
 
         Try
             Dim writing As New StreamWriter(file)
-            Dim reading As New StreamReader(file2)
-            Dim earn As String
+            Dim reading As New StreamReader(template)
+            Dim row As String
 
             While reading.Read <> -1
                 writing.WriteLine(reading.ReadLine())
             End While
 
             For i As Integer = 0 To arr.Count - 1
-                earn = ""
-                Dim c As exmanager = arr.Item(i)
+                row = ""
+                Dim trip As exmanager = arr.Item(i)
                 ' Records flagged "d" are not exported.
-                If c.mod_char <> "d" Then
+                If trip.mod_char <> "d" Then
                     ' Alternates shaded (style s22) and plain rows. The flag only flips on rows
                     ' that are written, so skipped records do not break the pattern.
-                    If once = False Then
-                        earn = "<Row>" + td + Net.WebUtility.HtmlEncode(c.type) + cloese + _
-                        td + c.dates + cloese + _
-                        td + Net.WebUtility.HtmlEncode(c.description) + cloese + _
-                        td + c.oStart + cloese + _
-                        td + c.oFinish + cloese + _
-                        ce + c.distance.ToString + cloese + _
-                            ce + Format(CDbl(c.rate), "#0.00") + cloese + _
-                        ce + Format(CDbl(c.amount), "#0.00") + cloese + _
+                    If lastShaded = False Then
+                        row = "<Row>" + shadedText + Net.WebUtility.HtmlEncode(trip.type) + cellEnd + _
+                        shadedText + trip.dates + cellEnd + _
+                        shadedText + Net.WebUtility.HtmlEncode(trip.description) + cellEnd + _
+                        shadedText + trip.oStart + cellEnd + _
+                        shadedText + trip.oFinish + cellEnd + _
+                        shadedNumber + trip.distance.ToString + cellEnd + _
+                            shadedNumber + Format(CDbl(trip.rate), "#0.00") + cellEnd + _
+                        shadedNumber + Format(CDbl(trip.amount), "#0.00") + cellEnd + _
                         "</Row>"
 
-                        once = True
+                        lastShaded = True
                     Else
-                        earn = "<Row>" + tf + Net.WebUtility.HtmlEncode(c.type) + cloese + _
-                        tf + c.dates + cloese + _
-                        tf + Net.WebUtility.HtmlEncode(c.description) + cloese + _
-                        tf + c.oStart + cloese + _
-                        tf + c.oFinish + cloese + _
-                        cf + c.distance.ToString + cloese + _
-                            cf + Format(CDbl(c.rate), "#0.00") + cloese + _
-                        cf + Format(CDbl(c.amount), "#0.00") + cloese + _
+                        row = "<Row>" + plainText + Net.WebUtility.HtmlEncode(trip.type) + cellEnd + _
+                        plainText + trip.dates + cellEnd + _
+                        plainText + Net.WebUtility.HtmlEncode(trip.description) + cellEnd + _
+                        plainText + trip.oStart + cellEnd + _
+                        plainText + trip.oFinish + cellEnd + _
+                        plainNumber + trip.distance.ToString + cellEnd + _
+                            plainNumber + Format(CDbl(trip.rate), "#0.00") + cellEnd + _
+                        plainNumber + Format(CDbl(trip.amount), "#0.00") + cellEnd + _
                         "</Row>"
 
-                        once = False
+                        lastShaded = False
                     End If
-                    writing.WriteLine(earn)
+                    writing.WriteLine(row)
                 End If
             Next
 
             reading.Close()
-            file2.Close()
+            template.Close()
 
             ' The footer template is appended after the rows, just as the header was copied before
             ' them.
-            file2 = New FileStream(fullAppPath + "/tempe", FileMode.Open, FileAccess.Read)
-            reading = New StreamReader(file2)
+            template = New FileStream(fullAppPath + "/tempe", FileMode.Open, FileAccess.Read)
+            reading = New StreamReader(template)
             While reading.Read <> -1
                 writing.WriteLine(reading.ReadLine())
             End While
@@ -269,17 +269,17 @@ Public Class exportxl
     Public Sub ascendDate()
         Dim x As Integer
         Dim y As Integer
-        Dim key As Integer
+        Dim earliest As Integer
 
         Try
-            key = 0
-            Dim tmpclass As exmanager = New exmanager
+            earliest = 0
+            Dim swap As exmanager = New exmanager
             Dim small As String
             For x = 0 To arr.Count - 2
                 Dim c As exmanager = New exmanager
                 c = arr.Item(x)
                 small = c.dates
-                key = x
+                earliest = x
                 For y = (x + 1) To arr.Count - 1
                     Dim d As exmanager = New exmanager
                     d = arr.Item(y)
@@ -287,14 +287,14 @@ Public Class exportxl
                     ' InvalidCastException, which is not caught here and propagates to the caller
                     ' before any file is touched.
                     If CDate(small) > CDate(d.dates) Then
-                        key = y
+                        earliest = y
                         small = d.dates
                     End If
                 Next
                 Dim e As exmanager = arr.Item(x)
-                tmpclass = e
-                arr.Item(x) = arr.Item(key)
-                arr.Item(key) = tmpclass
+                swap = e
+                arr.Item(x) = arr.Item(earliest)
+                arr.Item(earliest) = swap
             Next
         Catch ex As System.InvalidOperationException
             MsgBox(ex.ToString)

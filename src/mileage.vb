@@ -7,7 +7,7 @@ Public Class mileage
     Private editind As Integer
     Dim savePressed As Boolean
     Private index As Integer
-    Dim strr As String
+    Dim mode As String
     Public Declare Function CreateProcess Lib "Coredll.dll" (ByVal imageName As String, ByVal cmdLine As String, ByVal lpProcessAttributes As IntPtr, ByVal lpThreadAttributes As IntPtr, ByVal boolInheritHandles As Integer, ByVal dwCreationFlags As Integer, ByVal lpEnvironment As IntPtr, ByVal lpCurrentDir As IntPtr, ByVal si() As Byte, ByVal pi As ProcessInfo) As Integer
     ''' <summary>
     ''' Starts the device help viewer at the mileage anchor of MileageManager.htm. The 129-byte
@@ -122,7 +122,7 @@ Public Class mileage
     End Sub
 
     Private Sub mileage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim ind, leftm, vspace As Integer
+        Dim ind, rowHeight, vspace As Integer
         ind = 2
         vspace = 3
         dc = Module2.dc
@@ -139,7 +139,7 @@ Public Class mileage
         ' are 480 - 237 = 243 wide from left 208, ending at 451, clear of the help icon at 430.
         If (Screen.PrimaryScreen.Bounds.Size.Width = 480 And Screen.PrimaryScreen.Bounds.Size.Height() = 640) Or (Screen.PrimaryScreen.Bounds.Size.Width = 640 And Screen.PrimaryScreen.Bounds.Size.Height() = 480) Or (Screen.PrimaryScreen.Bounds.Size.Width = 480 And Screen.PrimaryScreen.Bounds.Size.Height() = 480) Then
             'Form is being displayed on a VGA Device           
-            leftm = 35
+            rowHeight = 35
             help1.Left = (Screen.PrimaryScreen.Bounds.Size.Width - 50)
             help2.Left = (Screen.PrimaryScreen.Bounds.Size.Width - 50)
             typeCombo.Width = (Screen.PrimaryScreen.Bounds.Size.Width - (237))
@@ -174,7 +174,7 @@ Public Class mileage
         ElseIf Screen.PrimaryScreen.Bounds.Size.Width = 320 And Screen.PrimaryScreen.Bounds.Size.Height() = 320 Then
 
             'Form is being displayed on a QVGA Device
-            leftm = 22
+            rowHeight = 22
             help1.Left = (Screen.PrimaryScreen.Bounds.Size.Width - 36)
             help2.Left = (Screen.PrimaryScreen.Bounds.Size.Width - 36)
             ' Here fields keep their designer Left of 108. At width 320 they are 320 - 123 = 197
@@ -191,7 +191,7 @@ Public Class mileage
             
 
         Else
-            leftm = 20
+            rowHeight = 20
             help1.Left = (Screen.PrimaryScreen.Bounds.Size.Width - 36)
             help2.Left = (Screen.PrimaryScreen.Bounds.Size.Width - 36)
             typeCombo.Width = (Screen.PrimaryScreen.Bounds.Size.Width - (123))
@@ -207,64 +207,64 @@ Public Class mileage
         End If
 
         Label6.Width = (Screen.PrimaryScreen.Bounds.Size.Width - 40)
-        Label6.Height = leftm
-        typeCombo.Height = leftm
-        DateTimePicker1.Height = leftm
-        txtdesc.Height = leftm
-        oStart.Height = leftm
-        oFinish.Height = leftm
-        txtdistance.Height = leftm
-        cFactor.Height = leftm
-        txtamount.Height = leftm
-        Label7.Height = leftm
-        Label1.Height = leftm
-        Label2.Height = leftm
-        Label8.Height = leftm
-        Label4.Height = leftm
-        Label5.Height = leftm
-        Label9.Height = leftm
-        Label3.Height = leftm
+        Label6.Height = rowHeight
+        typeCombo.Height = rowHeight
+        DateTimePicker1.Height = rowHeight
+        txtdesc.Height = rowHeight
+        oStart.Height = rowHeight
+        oFinish.Height = rowHeight
+        txtdistance.Height = rowHeight
+        cFactor.Height = rowHeight
+        txtamount.Height = rowHeight
+        Label7.Height = rowHeight
+        Label1.Height = rowHeight
+        Label2.Height = rowHeight
+        Label8.Height = rowHeight
+        Label4.Height = rowHeight
+        Label5.Height = rowHeight
+        Label9.Height = rowHeight
+        Label3.Height = rowHeight
 
 
-        ' Rows step by leftm + vspace. That is 38 on VGA (tops 2, 40, 78, ...) and 23 in the
+        ' Rows step by rowHeight + vspace. That is 38 on VGA (tops 2, 40, 78, ...) and 23 in the
         ' default branch (2, 25, 48, ... up to 186 for the amount row).
         Label6.Top = ind
-        ind = ind + leftm + vspace
+        ind = ind + rowHeight + vspace
 
         typeCombo.Top = ind
         Label7.Top = ind
         
-        ind = ind + leftm + vspace
+        ind = ind + rowHeight + vspace
 
         DateTimePicker1.Top = ind
         Label1.Top = ind
         
-        ind = ind + leftm + vspace
+        ind = ind + rowHeight + vspace
 
         txtdesc.Top = ind
         Label2.Top = ind
         
-        ind = ind + leftm + vspace
+        ind = ind + rowHeight + vspace
 
         oStart.Top = ind
         Label8.Top = ind
         
-        ind = ind + leftm + vspace
+        ind = ind + rowHeight + vspace
 
         oFinish.Top = ind
         Label4.Top = ind
         
-        ind = ind + leftm + vspace
+        ind = ind + rowHeight + vspace
 
         txtdistance.Top = ind
         Label5.Top = ind
         
-        ind = ind + leftm + vspace
+        ind = ind + rowHeight + vspace
 
         cFactor.Top = ind
         Label9.Top = ind
         
-        ind = ind + leftm + vspace
+        ind = ind + rowHeight + vspace
 
         txtamount.Top = ind
         Label3.Top = ind
@@ -273,24 +273,24 @@ Public Class mileage
         ' modification is "e" for edit or "n" for new. Any other value leaves the fields at
         ' designer defaults, and Closing then stores it as a new entry.
         If modification = "e" Then
-            Dim eval1 As New view.exmanager
+            Dim trip As New view.exmanager
             Dim vind As New view.verticalindex
             ' Editing needs a selected ListView row. frm.vertical maps that row to the entry's
             ' index in frm.records, so the row and list positions can differ.
             vind = CType(frm.vertical.Item(frm.ListView1.SelectedIndices(0)), view.verticalindex)
-            eval1 = CType(frm.records.Item(vind.index), view.exmanager)
-            txtamount.Text = Format(eval1.amount, "#0.00")
+            trip = CType(frm.records.Item(vind.index), view.exmanager)
+            txtamount.Text = Format(trip.amount, "#0.00")
             ' dates was stored as DateTimePicker1.Text in short format, so CDate must read it back
             ' with the same regional date format.
-            DateTimePicker1.Value = CDate(eval1.dates)
-            txtdesc.Text = eval1.description
-            oFinish.Text = eval1.oFinish
-            oStart.Text = eval1.oStart
-            editind = eval1.id
+            DateTimePicker1.Value = CDate(trip.dates)
+            txtdesc.Text = trip.description
+            oFinish.Text = trip.oFinish
+            oStart.Text = trip.oStart
+            editind = trip.id
 
-            typeCombo.Text = eval1.type
-            cFactor.Text = Format(eval1.rate, "#0.000")
-            txtdistance.Text = eval1.distance
+            typeCombo.Text = trip.type
+            cFactor.Text = Format(trip.rate, "#0.000")
+            txtdistance.Text = trip.distance
         ElseIf modification = "n" Then
             oStart.Text = ""
             ' dt must be 0 or 1, because the combo holds only "Business" and "Personal".
@@ -305,10 +305,10 @@ Public Class mileage
     End Sub
     Property modification() As String
         Get
-            Return strr
+            Return mode
         End Get
         Set(ByVal Value As String)
-            strr = Value
+            mode = Value
         End Set
     End Property
 
@@ -456,12 +456,12 @@ Public Class mileage
         TabControl1.Height = Me.ClientSize.Height
         TabControl1.Width = Screen.PrimaryScreen.Bounds.Size.Width
 
-        Dim ind, leftm, vspace As Integer
+        Dim ind, rowHeight, vspace As Integer
         ind = 2
         vspace = 3
         If (Screen.PrimaryScreen.Bounds.Size.Width = 480 And Screen.PrimaryScreen.Bounds.Size.Height() = 640) Or (Screen.PrimaryScreen.Bounds.Size.Width = 640 And Screen.PrimaryScreen.Bounds.Size.Height() = 480) Or (Screen.PrimaryScreen.Bounds.Size.Width = 480 And Screen.PrimaryScreen.Bounds.Size.Height() = 480) Then
             'Form is being displayed on a VGA Device           
-            leftm = 35
+            rowHeight = 35
             help1.Left = (Screen.PrimaryScreen.Bounds.Size.Width - 50)
             help2.Left = (Screen.PrimaryScreen.Bounds.Size.Width - 50)
             typeCombo.Width = (Screen.PrimaryScreen.Bounds.Size.Width - (237))
@@ -496,7 +496,7 @@ Public Class mileage
         ElseIf Screen.PrimaryScreen.Bounds.Size.Width = 320 And Screen.PrimaryScreen.Bounds.Size.Height() = 320 Then
 
             'Form is being displayed on a QVGA Device
-            leftm = 22
+            rowHeight = 22
             help1.Left = (Screen.PrimaryScreen.Bounds.Size.Width - 36)
             help2.Left = (Screen.PrimaryScreen.Bounds.Size.Width - 36)
             typeCombo.Width = (Screen.PrimaryScreen.Bounds.Size.Width - (123))
@@ -510,7 +510,7 @@ Public Class mileage
 
 
         Else
-            leftm = 20
+            rowHeight = 20
             help1.Left = (Screen.PrimaryScreen.Bounds.Size.Width - 36)
             help2.Left = (Screen.PrimaryScreen.Bounds.Size.Width - 36)
             typeCombo.Width = (Screen.PrimaryScreen.Bounds.Size.Width - (123))
@@ -525,63 +525,63 @@ Public Class mileage
 
         End If
         Label6.Width = (Screen.PrimaryScreen.Bounds.Size.Width - 40)
-        Label6.Height = leftm
-        typeCombo.Height = leftm
-        DateTimePicker1.Height = leftm
-        txtdesc.Height = leftm
-        oStart.Height = leftm
-        oFinish.Height = leftm
-        txtdistance.Height = leftm
-        cFactor.Height = leftm
-        txtamount.Height = leftm
+        Label6.Height = rowHeight
+        typeCombo.Height = rowHeight
+        DateTimePicker1.Height = rowHeight
+        txtdesc.Height = rowHeight
+        oStart.Height = rowHeight
+        oFinish.Height = rowHeight
+        txtdistance.Height = rowHeight
+        cFactor.Height = rowHeight
+        txtamount.Height = rowHeight
 
-        Label7.Height = leftm
-        Label1.Height = leftm
-        Label2.Height = leftm
-        Label8.Height = leftm
-        Label4.Height = leftm
-        Label5.Height = leftm
-        Label9.Height = leftm
-        Label3.Height = leftm
+        Label7.Height = rowHeight
+        Label1.Height = rowHeight
+        Label2.Height = rowHeight
+        Label8.Height = rowHeight
+        Label4.Height = rowHeight
+        Label5.Height = rowHeight
+        Label9.Height = rowHeight
+        Label3.Height = rowHeight
 
         
         Label6.Top = ind
-        ind = ind + leftm + vspace
+        ind = ind + rowHeight + vspace
 
         typeCombo.Top = ind
         Label7.Top = ind
 
-        ind = ind + leftm + vspace
+        ind = ind + rowHeight + vspace
 
         DateTimePicker1.Top = ind
         Label1.Top = ind
 
-        ind = ind + leftm + vspace
+        ind = ind + rowHeight + vspace
 
         txtdesc.Top = ind
         Label2.Top = ind
 
-        ind = ind + leftm + vspace
+        ind = ind + rowHeight + vspace
 
         oStart.Top = ind
         Label8.Top = ind
 
-        ind = ind + leftm + vspace
+        ind = ind + rowHeight + vspace
 
         oFinish.Top = ind
         Label4.Top = ind
 
-        ind = ind + leftm + vspace
+        ind = ind + rowHeight + vspace
 
         txtdistance.Top = ind
         Label5.Top = ind
 
-        ind = ind + leftm + vspace
+        ind = ind + rowHeight + vspace
 
         cFactor.Top = ind
         Label9.Top = ind
 
-        ind = ind + leftm + vspace
+        ind = ind + rowHeight + vspace
 
         txtamount.Top = ind
         Label3.Top = ind

@@ -376,7 +376,7 @@ Public Class pref
 
         Else
             Try
-                Dim dThroww As Double = CDbl(rateBox.Text)
+                Dim rate As Double = CDbl(rateBox.Text)
             Catch Exc As Exception
                 MsgBox("Please enter a valid value for 'Reimbursement Rate'.", MsgBoxStyle.Exclamation)
             End Try
@@ -388,7 +388,7 @@ Public Class pref
 
         Else
             Try
-                Dim dThroww As Double = CDbl(readingBox.Text)
+                Dim reading As Double = CDbl(readingBox.Text)
             Catch Exc As Exception
                 MsgBox("Please enter a valid value for 'Current Odometer Reading'.", MsgBoxStyle.Exclamation)
             End Try
@@ -637,17 +637,17 @@ Public Class pref
         End If
 
 
-        Dim d As Double
-        Dim g As Double
+        Dim rate As Double
+        Dim reading As Double
         Try
-            d = CDbl(rateBox.Text)
+            rate = CDbl(rateBox.Text)
         Catch Exc As Exception
             MsgBox("Please enter a valid value for 'Reimbursement Rate'.", MsgBoxStyle.Exclamation)
             Exit Sub
         End Try
 
         Try
-            g = CDbl(readingBox.Text)
+            reading = CDbl(readingBox.Text)
         Catch Exc As Exception
             MsgBox("Please enter a valid value for 'Current Odometer Reading'.", MsgBoxStyle.Exclamation)
             Exit Sub

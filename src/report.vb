@@ -742,30 +742,30 @@ Public Class report
     ''' partly sorted.
     ''' </summary>
     Sub ascendDate()
-        Dim i, j, large As Integer
+        Dim i, j, earliest As Integer
         Dim temp As String
         Dim nextExp, currentExp, swapExp As exmanager
         Try
-            large = 0
+            earliest = 0
             swapExp = New exmanager
             For i = 0 To arr.Count - 2
                 currentExp = New exmanager
                 currentExp = CType(arr.Item(i), exmanager)
                 temp = currentExp.dates
-                large = i
+                earliest = i
                 For j = i + 1 To arr.Count - 1
                     nextExp = New exmanager
                     nextExp = CType(arr.Item(j), exmanager)
                     If CDate(temp) > CDate(nextExp.dates) Then
-                        large = j
+                        earliest = j
                         temp = nextExp.dates
                     End If
                 Next
-                ' When large equals i this swaps the item with itself, which leaves the list
+                ' When earliest equals i this swaps the item with itself, which leaves the list
                 ' unchanged.
                 swapExp = CType(arr.Item(i), exmanager)
-                arr.Item(i) = arr.Item(large)
-                arr.Item(large) = swapExp
+                arr.Item(i) = arr.Item(earliest)
+                arr.Item(earliest) = swapExp
             Next
         Catch ex As System.Exception
             MsgBox(ex.ToString)

@@ -62,9 +62,9 @@ Public Class view
     ''' otherwise.
     ''' </summary>
     Public Function clicked() As Integer    ''Shows help screens
-        Dim procNFo As New ProcessInfo
+        Dim pi As New ProcessInfo
         Dim hresults As Int32
-        Dim px1() As Byte = New Byte(128) {}
+        Dim si() As Byte = New Byte(128) {}
         If Panel1.Visible Or Panel2.Visible Then
             hresults = CreateProcess("\Windows\PegHelp.exe", _
                               "MileageManager.htm#sorting", _
@@ -74,8 +74,8 @@ Public Class view
                               0, _
                               IntPtr.Zero, _
                               IntPtr.Zero, _
-                              px1, _
-                              procNFo)
+                              si, _
+                              pi)
         Else
             hresults = CreateProcess("\Windows\PegHelp.exe", _
                                       "MileageManager.htm#Main_Contents", _
@@ -85,8 +85,8 @@ Public Class view
                                       0, _
                                       IntPtr.Zero, _
                                       IntPtr.Zero, _
-                                      px1, _
-                                      procNFo)
+                                      si, _
+                                      pi)
         End If
     End Function
 
