@@ -25,20 +25,15 @@ Public Class export
            ByVal pi As ProcessInfo) As Integer
 
     Public Function clicked() As Integer
-        Dim rslt As Integer
-        Dim lpProcessAttributes As IntPtr
-        Dim lpThreadAttributes As IntPtr
-        Dim lpEnvironment As IntPtr
-        Dim lpCurrentDir As IntPtr
         Dim si(128) As Byte
 
         Dim pi As New ProcessInfo()
 
         ' Opens the help viewer at the "export" anchor of the help file.
-        rslt = CreateProcess("\Windows\PegHelp.exe", _
-          "MileageManager.htm#export", lpProcessAttributes, _
-          lpThreadAttributes, 0, 0, _
-          lpEnvironment, lpCurrentDir, _
+        CreateProcess("\Windows\PegHelp.exe", _
+          "MileageManager.htm#export", IntPtr.Zero, _
+          IntPtr.Zero, 0, 0, _
+          IntPtr.Zero, IntPtr.Zero, _
           si, pi)
 
     End Function
@@ -61,7 +56,6 @@ Public Class export
         End Try
     End Sub
     Private Sub export_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim i As Integer
         ' Holds fields 0 to 10 of one record. A line with more than 11 fields throws, which the
         ' general Catch reports.
         Dim fields(10) As String
@@ -188,7 +182,7 @@ Public Class export
                     ' Rate and amount always get two decimals, e.g. 0.5 -> "0.50" and 12 ->
                     ' "12.00". Distance uses default formatting. A field holding a comma, such as a
                     ' figure in a culture that writes decimals with one, is quoted.
-                    textline = CsvField(trip.type) + "," + trip.dates + "," + CsvField(trip.description) + "," + CsvField(trip.oStart) + "," + CsvField(trip.oFinish) + "," + CsvField(trip.distance.ToString) + "," + CsvField(Format((trip.rate), "#0.00")) + "," + CsvField(Format((trip.amount), "#0.00"))
+                    textline = CsvField(trip.type) + "," + trip.dates + "," + CsvField(trip.description) + "," + CsvField(trip.oStart) + "," + CsvField(trip.oFinish) + "," + CsvField(trip.distance.ToString) + "," + CsvField(Format(trip.rate, "#0.00")) + "," + CsvField(Format(trip.amount, "#0.00"))
                     strmWriter.WriteLine(textline)
                 End If
             Next
@@ -224,16 +218,14 @@ Public Class export
             Dim j As Integer
             Dim temp As String
             Dim earliest As Integer = 0
-            Dim swap As New exmanager
-            Dim other As New exmanager
-            Dim current As New exmanager
+            Dim swap As exmanager
+            Dim other As exmanager
+            Dim current As exmanager
             For i = 0 To arr.Count - 2
-                current = New exmanager
                 current = CType(arr(i), exmanager)
                 temp = current.dates
                 earliest = i
                 For j = i + 1 To arr.Count - 1
-                    other = New exmanager
                     other = CType(arr(j), exmanager)
                     ' CDate throws InvalidCastException on an unparsable date. That is not caught
                     ' here, so it reaches the menu handler's Catch.

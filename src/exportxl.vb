@@ -24,11 +24,9 @@ Public Class exportxl
     ''' returns 0.
     ''' </summary>
     Public Function clicked() As Integer
-        Dim hWprocInfo As Integer
-        Dim cmdLineString As String = "MileageManager.htm#export"
         Dim si(128) As Byte
         Dim pi As ProcessInfo = New ProcessInfo
-        hWprocInfo = CreateProcess("\Windows\PegHelp.exe", cmdLineString, IntPtr.Zero, _
+        CreateProcess("\Windows\PegHelp.exe", "MileageManager.htm#export", IntPtr.Zero, _
   IntPtr.Zero, 0, 0, IntPtr.Zero, IntPtr.Zero, si, pi)
     End Function
 
@@ -167,8 +165,6 @@ Public Class exportxl
     Public Sub startExporting()
         Dim file As FileStream
         Dim template As FileStream
-        Dim folder As String
-        Dim fullAppPath As String
         Dim shadedText As String
         Dim shadedNumber As String
         Dim plainText As String
@@ -181,8 +177,6 @@ Public Class exportxl
         plainText = "<Cell><Data ss:Type=" & """" & "String" & """" & ">"
         plainNumber = "<Cell><Data ss:Type=" & """" & "Number" & """" & ">"
 
-        folder = [Assembly].GetExecutingAssembly().Location
-        fullAppPath = Path.GetDirectoryName(folder)
         ascendDate()
 
         ' Create then reopen, so a longer existing file is truncated first and no old bytes remain
@@ -219,8 +213,8 @@ Public Class exportxl
                         shadedText + trip.oStart + cellEnd + _
                         shadedText + trip.oFinish + cellEnd + _
                         shadedNumber + trip.distance.ToString + cellEnd + _
-                            shadedNumber + Format(CDbl(trip.rate), "#0.00") + cellEnd + _
-                        shadedNumber + Format(CDbl(trip.amount), "#0.00") + cellEnd + _
+                            shadedNumber + Format(trip.rate, "#0.00") + cellEnd + _
+                        shadedNumber + Format(trip.amount, "#0.00") + cellEnd + _
                         "</Row>"
 
                         lastShaded = True
@@ -231,8 +225,8 @@ Public Class exportxl
                         plainText + trip.oStart + cellEnd + _
                         plainText + trip.oFinish + cellEnd + _
                         plainNumber + trip.distance.ToString + cellEnd + _
-                            plainNumber + Format(CDbl(trip.rate), "#0.00") + cellEnd + _
-                        plainNumber + Format(CDbl(trip.amount), "#0.00") + cellEnd + _
+                            plainNumber + Format(trip.rate, "#0.00") + cellEnd + _
+                        plainNumber + Format(trip.amount, "#0.00") + cellEnd + _
                         "</Row>"
 
                         lastShaded = False
@@ -273,16 +267,14 @@ Public Class exportxl
 
         Try
             earliest = 0
-            Dim swap As exmanager = New exmanager
+            Dim swap As exmanager
             Dim small As String
             For x = 0 To arr.Count - 2
-                Dim c As exmanager = New exmanager
-                c = arr.Item(x)
+                Dim c As exmanager = arr.Item(x)
                 small = c.dates
                 earliest = x
                 For y = (x + 1) To arr.Count - 1
-                    Dim d As exmanager = New exmanager
-                    d = arr.Item(y)
+                    Dim d As exmanager = arr.Item(y)
                     ' CDate parses with the current culture. An unparseable date throws
                     ' InvalidCastException, which is not caught here and propagates to the caller
                     ' before any file is touched.
@@ -291,8 +283,7 @@ Public Class exportxl
                         small = d.dates
                     End If
                 Next
-                Dim e As exmanager = arr.Item(x)
-                swap = e
+                swap = arr.Item(x)
                 arr.Item(x) = arr.Item(earliest)
                 arr.Item(earliest) = swap
             Next

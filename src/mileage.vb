@@ -14,10 +14,9 @@ Public Class mileage
     ''' zeroed buffer is passed as the startup info.
     ''' </summary>
     Public Function clicked() As Integer
-        Dim dimsa As Integer
         Dim si(128) As Byte
         Dim pi As New ProcessInfo
-        dimsa = CreateProcess("\Windows\PegHelp.exe", "MileageManager.htm#mileage", IntPtr.Zero, IntPtr.Zero, 0, 0, IntPtr.Zero, IntPtr.Zero, si, pi)
+        CreateProcess("\Windows\PegHelp.exe", "MileageManager.htm#mileage", IntPtr.Zero, IntPtr.Zero, 0, 0, IntPtr.Zero, IntPtr.Zero, si, pi)
 
     End Function
     Public Sub New()
@@ -273,8 +272,8 @@ Public Class mileage
         ' modification is "e" for edit or "n" for new. Any other value leaves the fields at
         ' designer defaults, and Closing then stores it as a new entry.
         If modification = "e" Then
-            Dim trip As New view.exmanager
-            Dim vind As New view.verticalindex
+            Dim trip As view.exmanager
+            Dim vind As view.verticalindex
             ' Editing needs a selected ListView row. frm.vertical maps that row to the entry's
             ' index in frm.records, so the row and list positions can differ.
             vind = CType(frm.vertical.Item(frm.ListView1.SelectedIndices(0)), view.verticalindex)

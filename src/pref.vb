@@ -53,12 +53,11 @@ Public Class pref
     ''' </summary>
     Function clicked() As Integer
 
-        Dim retVal As Integer
         ' Passed as the startup-info buffer that CreateProcess takes as a byte array.
         Dim si(128) As Byte
         Dim pi As New ProcessInfo
 
-        retVal = CreateProcess("\Windows\PegHelp.exe", "MileageManager.htm#preferences", IntPtr.Zero, _
+        CreateProcess("\Windows\PegHelp.exe", "MileageManager.htm#preferences", IntPtr.Zero, _
        IntPtr.Zero, 0, 0, IntPtr.Zero, IntPtr.Zero, si, pi)
 
 

@@ -47,10 +47,9 @@ Public Class report
     ''' CreateProcess import. si is a zero-filled buffer passed in the start-up info position.
     ''' </summary>
     Public Function clicked() As Integer
-        Dim result As Integer
         Dim si(128) As Byte 'create process struct + initialized, so we won't get an error
         Dim pi As New ProcessInfo 'procees info
-        result = CreateProcess("\Windows\PegHelp.exe", "MileageManager.htm#reports", IntPtr.Zero, IntPtr.Zero, 0, 0, IntPtr.Zero, IntPtr.Zero, si, pi)
+        CreateProcess("\Windows\PegHelp.exe", "MileageManager.htm#reports", IntPtr.Zero, IntPtr.Zero, 0, 0, IntPtr.Zero, IntPtr.Zero, si, pi)
     End Function
 
     ''' <summary>
@@ -281,7 +280,7 @@ Public Class report
                 tempExp.id = CInt(tempArr(1))
                 tempExp.mod_char = CChar(tempArr(0))
                 tempExp.amount = Double.Parse(tempArr(3), CultureInfo.InvariantCulture)
-                tempExp.dates = CStr(tempArr(2))
+                tempExp.dates = tempArr(2)
                 tempExp.description = FromRecordText(tempArr(4))
                 tempExp.oStart = FromRecordText(tempArr(5))
                 tempExp.oFinish = FromRecordText(tempArr(6))
@@ -368,8 +367,7 @@ Public Class report
     End Sub
 
     Sub saveCSV()
-        Dim t, tab As Integer
-        tab = 0
+        Dim t As Integer
         Dim tempString As String = ""
         ' grandTotal is reset at the start of each save, so saving twice does not double the
         ' total.
@@ -410,7 +408,6 @@ Public Class report
                 If extemp.mod_char <> "d" Then 'deleted records are skipped
                     If typeCombo.SelectedIndex = 0 Then
                         If Not dateSet Then
-                            tab = 0
                             tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                             If CheckBox2.Checked Then
                                 tempString = tempString & CsvField(extemp.oStart) & "," & CsvField(extemp.oFinish) & ","
@@ -434,7 +431,6 @@ Public Class report
                             ' The range is inclusive at both ends, dt1 <= date <= dt2. dt1 and dt2
                             ' come from the pickers' short-date text, so both hold midnight.
                             If ((dt1.CompareTo(tempDate) <= 0) And (dt2.CompareTo(tempDate) >= 0)) Then
-                                tab = 0
                                 tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                                 If CheckBox2.Checked Then
                                     tempString = tempString & CsvField(extemp.oStart) & "," & CsvField(extemp.oFinish) & ","
@@ -451,7 +447,6 @@ Public Class report
                     ElseIf typeCombo.SelectedIndex = 1 Then
                         'business
                         If Not dateSet And extemp.type = "Business" Then
-                            tab = 0
                             tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                             If CheckBox2.Checked Then
                                 tempString = tempString & CsvField(extemp.oStart) & "," & CsvField(extemp.oFinish) & ","
@@ -471,7 +466,6 @@ Public Class report
                             Dim tempDate As Date
                             tempDate = CDate(extemp.dates)
                             If ((dt1.CompareTo(tempDate) <= 0) And (dt2.CompareTo(tempDate) >= 0)) And extemp.type = "Business" Then
-                                tab = 0
                                 tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                                 If CheckBox2.Checked Then
                                     tempString = tempString & CsvField(extemp.oStart) & "," & CsvField(extemp.oFinish) & ","
@@ -487,7 +481,6 @@ Public Class report
                         End If
                     ElseIf typeCombo.SelectedIndex = 2 Then
                         If Not dateSet And extemp.type = "Personal" Then
-                            tab = 0
                             tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                             If CheckBox2.Checked Then
                                 tempString = tempString & CsvField(extemp.oStart) & "," & CsvField(extemp.oFinish) & ","
@@ -505,7 +498,6 @@ Public Class report
                             Dim tempDate As Date
                             tempDate = CDate(extemp.dates)
                             If ((dt1.CompareTo(tempDate) <= 0) And (dt2.CompareTo(tempDate) >= 0)) And extemp.type = "Personal" Then
-                                tab = 0
                                 tempString = tempString & extemp.dates & "," & CsvField(extemp.description) & ","
                                 If CheckBox2.Checked Then
                                     tempString = tempString & CsvField(extemp.oStart) & "," & CsvField(extemp.oFinish) & ","
@@ -545,8 +537,7 @@ Public Class report
     End Sub
 
     Sub saveHtml()
-        Dim t, tab As Integer
-        tab = 0
+        Dim t As Integer
         Dim tempString As String = ""
         grandTotal = 0
         Dim evoFile As FileStream
@@ -588,7 +579,6 @@ Public Class report
                 If extemp.mod_char <> "d" Then 'deleted records are skipped
                     If typeCombo.SelectedIndex = 0 Then
                         If Not dateSet Then
-                            tab = 0
                             Writer.WriteLine("<tr>")
                             Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & Net.WebUtility.HtmlEncode(extemp.description) & "</td>")
                             If CheckBox2.Checked Then
@@ -606,7 +596,6 @@ Public Class report
                             Dim tempDate As Date
                             tempDate = CDate(extemp.dates)
                             If ((dt1.CompareTo(tempDate) <= 0) And (dt2.CompareTo(tempDate) >= 0)) Then
-                                tab = 0
                                 Writer.WriteLine("<tr>")
                                 Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & Net.WebUtility.HtmlEncode(extemp.description) & "</td>")
                                 If CheckBox2.Checked Then
@@ -625,7 +614,6 @@ Public Class report
                     ElseIf typeCombo.SelectedIndex = 1 Then
                         'business
                         If Not dateSet And extemp.type = "Business" Then
-                            tab = 0
                             Writer.WriteLine("<tr>")
                             Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & Net.WebUtility.HtmlEncode(extemp.description) & "</td>")
                             If CheckBox2.Checked Then
@@ -643,7 +631,6 @@ Public Class report
                             Dim tempDate As Date
                             tempDate = CDate(extemp.dates)
                             If ((dt1.CompareTo(tempDate) <= 0) And (dt2.CompareTo(tempDate) >= 0)) And extemp.type = "Business" Then
-                                tab = 0
                                 Writer.WriteLine("<tr>")
                                 Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & Net.WebUtility.HtmlEncode(extemp.description) & "</td>")
                                 If CheckBox2.Checked Then
@@ -661,7 +648,6 @@ Public Class report
                         End If
                     ElseIf typeCombo.SelectedIndex = 2 Then
                         If Not dateSet And extemp.type = "Personal" Then
-                            tab = 0
                             Writer.WriteLine("<tr>")
                             Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & Net.WebUtility.HtmlEncode(extemp.description) & "</td>")
                             If CheckBox2.Checked Then
@@ -679,7 +665,6 @@ Public Class report
                             Dim tempDate As Date
                             tempDate = CDate(extemp.dates)
                             If ((dt1.CompareTo(tempDate) <= 0) And (dt2.CompareTo(tempDate) >= 0)) And extemp.type = "Personal" Then
-                                tab = 0
                                 Writer.WriteLine("<tr>")
                                 Writer.WriteLine("<td width=""10%"" align=""right"">" & extemp.dates & "&nbsp;&nbsp;</td>" & "<td width=""23%"">" & Net.WebUtility.HtmlEncode(extemp.description) & "</td>")
                                 If CheckBox2.Checked Then
@@ -747,14 +732,11 @@ Public Class report
         Dim nextExp, currentExp, swapExp As exmanager
         Try
             earliest = 0
-            swapExp = New exmanager
             For i = 0 To arr.Count - 2
-                currentExp = New exmanager
                 currentExp = CType(arr.Item(i), exmanager)
                 temp = currentExp.dates
                 earliest = i
                 For j = i + 1 To arr.Count - 1
-                    nextExp = New exmanager
                     nextExp = CType(arr.Item(j), exmanager)
                     If CDate(temp) > CDate(nextExp.dates) Then
                         earliest = j

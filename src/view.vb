@@ -63,10 +63,9 @@ Public Class view
     ''' </summary>
     Public Function clicked() As Integer    ''Shows help screens
         Dim pi As New ProcessInfo
-        Dim hresults As Int32
         Dim si() As Byte = New Byte(128) {}
         If Panel1.Visible Or Panel2.Visible Then
-            hresults = CreateProcess("\Windows\PegHelp.exe", _
+            CreateProcess("\Windows\PegHelp.exe", _
                               "MileageManager.htm#sorting", _
                               IntPtr.Zero, _
                               IntPtr.Zero, _
@@ -77,7 +76,7 @@ Public Class view
                               si, _
                               pi)
         Else
-            hresults = CreateProcess("\Windows\PegHelp.exe", _
+            CreateProcess("\Windows\PegHelp.exe", _
                                       "MileageManager.htm#Main_Contents", _
                                       IntPtr.Zero, _
                                       IntPtr.Zero, _
@@ -125,7 +124,6 @@ Public Class view
         ListView1.Items.Clear()     ''adds new records into listview
         vertical.Clear()
         For i = 0 To records.Count - 1
-            r = New exmanager()
             r = CType(records.Item(i), exmanager)
             If r.mod_char = "d" Then
                 '' do nothing
@@ -211,8 +209,6 @@ Public Class view
     Private Sub mnuedit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuedit.Click
         If ListView1.SelectedIndices.Count > 0 Then
             Dim frm As New mileage
-            Dim h As Integer
-            h = ListView1.SelectedIndices(0)
             frm.modification = "e"  ''edit
             frm.frmobject = Me
             frm.ShowDialog()
@@ -229,8 +225,6 @@ Public Class view
             If Res = DialogResult.Yes Then
                 Dim rec As exmanager
                 Dim index As verticalindex
-                rec = New exmanager
-                index = New verticalindex
                 ' A list row maps to records through vertical, not directly, because filters skip
                 ' records and sorts reorder rows.
                 index = vertical.Item(ListView1.SelectedIndices(0))
@@ -274,7 +268,7 @@ Public Class view
                 Exit Sub
             End If
             ''runs only for the first time the program is executed after installation. creates the empty storage file
-            Dim sr1 As New StreamReader(CType(fs1, Stream))
+            Dim sr1 As New StreamReader(fs1)
             ' Read consumes one character before ReadLine takes the rest, so every stored line
             ' must begin with a throwaway character. save writes a space there; without it the
             ' first real character of the line is lost.
@@ -338,10 +332,9 @@ Public Class view
             ''runs only for the first time the program is executed after installation. creates the empty storage file
             Dim i As Integer
             Dim r As exmanager
-            Dim sr2 As New StreamWriter(CType(fs2, Stream))
+            Dim sr2 As New StreamWriter(fs2)
             Dim ln As String
             For i = 0 To records.Count - 1
-                r = New exmanager()
                 r = CType(records.Item(i), exmanager)
                 ln = ""
                 ' The leading space is the character showfile's sr1.Read swallows. Field order
@@ -369,7 +362,7 @@ Public Class view
     ''' </summary>
     Private Sub view_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Dim fs3 As New FileStream(fullAppPath + "/mmp", FileMode.Create, FileAccess.Write)
-        Dim sr3 As New StreamWriter(CType(fs3, Stream))
+        Dim sr3 As New StreamWriter(fs3)
         Dim ln As String
         ln = " " + dc.ToString + "," + dp.ToString(CultureInfo.InvariantCulture) + "," + dr.ToString + "," + dt.ToString + "," + oFin.ToString(CultureInfo.InvariantCulture)
         sr3.WriteLine(ln)
@@ -558,8 +551,6 @@ Public Class view
         If ListView1.SelectedIndices.Count > 0 Then
             Dim frm As New mileage
             Try
-                Dim h As Integer
-                h = ListView1.SelectedIndices(0)
                 frm.modification = "e"
                 frm.frmobject = Me
                 frm.ShowDialog()
@@ -579,8 +570,6 @@ Public Class view
             If Res = DialogResult.Yes Then
                 Dim rec As exmanager
                 Dim index1 As verticalindex
-                rec = New exmanager
-                index1 = New verticalindex
                 ' As in mnudelete_Click, the changed struct copy must be put back at the same
                 ' position.
                 index1 = vertical.Item(ListView1.SelectedIndices(0))
@@ -617,7 +606,6 @@ Public Class view
                 vertical.Clear()
                 ListView1.Items.Clear()     ''adds new records into listview
                 For i = 0 To records.Count - 1
-                    r = New exmanager()
                     r = CType(records.Item(i), exmanager)
                     d3 = CType(r.dates, Date)
                     If Not (r.mod_char = "d") And d1.CompareTo(d3) <= 0 And d2.CompareTo(d3) >= 0 Then
@@ -691,7 +679,6 @@ Public Class view
                 vertical.Clear()
                 ListView1.Items.Clear()     ''adds new records into listview
                 For i = 0 To records.Count - 1
-                    r = New exmanager()
                     r = CType(records.Item(i), exmanager)
                     If Not (r.mod_char = "d") And from <= r.amount And r.amount <= txtto Then
                         index = New verticalindex
@@ -755,9 +742,8 @@ Public Class view
 #Region " Bubble Sorting "
     Public Sub ascend()    ''sorts amount in ascending order
         Try
-            Dim vertical1 As ArrayList
             Dim r As exmanager
-            Dim min As String
+            Dim min As Double
             Dim m As Integer
             Dim ver1 As verticalindex
             Dim ver2 As verticalindex
@@ -766,42 +752,31 @@ Public Class view
             Dim r2 As exmanager
             Dim temp As ListViewItem
 
-            ' vertical1 is the same ArrayList as vertical, not a copy. The reordering below
-            ' therefore also reorders the row map used by delete, details and the total.
-            vertical1 = vertical
             m = 0
-            ver1 = New verticalindex
             ListView1.Items.Clear()
             ' Selection sort over the row map: each pass finds the smallest amount from i on and
             ' swaps it into place i. With 0 or 1 rows the loop does not run and the list is only
             ' redrawn.
-            For i As Integer = 0 To vertical1.Count - 2
-                r = New exmanager()
-                r = CType(records.Item(CType(vertical1.Item(i), verticalindex).index), exmanager)
-                ' min is held as text but compared through CDbl, so the order is numeric, not
-                ' alphabetical.
-                min = CStr(r.amount)
+            For i As Integer = 0 To vertical.Count - 2
+                r = CType(records.Item(CType(vertical.Item(i), verticalindex).index), exmanager)
+                min = r.amount
                 m = i
-                For j As Integer = i + 1 To vertical1.Count - 1
-                    rec = New exmanager()
-                    ver2 = New verticalindex
-                    ver2 = CType(vertical1.Item(j), verticalindex)
+                For j As Integer = i + 1 To vertical.Count - 1
+                    ver2 = CType(vertical.Item(j), verticalindex)
                     rec = CType(records.Item(ver2.index), exmanager)
-                    If CDbl(min) > CDbl(rec.amount) Then
+                    If min > rec.amount Then
                         m = j
                         min = rec.amount
                     End If
                 Next
-                ver1 = CType(vertical1.Item(i), verticalindex)
-                vertical1.Item(i) = vertical1.Item(m)
-                vertical1.Item(m) = ver1
+                ver1 = CType(vertical.Item(i), verticalindex)
+                vertical.Item(i) = vertical.Item(m)
+                vertical.Item(m) = ver1
             Next i
             '' load the values in records arraylist in vertical arraylist
 
-            For x As Integer = 0 To vertical1.Count - 1
-                r2 = New exmanager()
-                ver3 = New verticalindex
-                ver3 = CType(vertical1.Item(x), verticalindex)
+            For x As Integer = 0 To vertical.Count - 1
+                ver3 = CType(vertical.Item(x), verticalindex)
                 r2 = CType(records.Item(ver3.index), exmanager)
                 temp = New ListViewItem()
                 temp.SubItems.Add(r2.dates)
@@ -829,9 +804,8 @@ Public Class view
     Public Sub descend()    ''sorts amount in descending order
         Try
 
-            Dim vertical1 As ArrayList
             Dim r As exmanager
-            Dim max As String
+            Dim max As Double
             Dim m As Integer
             Dim ver1 As verticalindex
             Dim ver2 As verticalindex
@@ -840,36 +814,29 @@ Public Class view
             Dim r2 As exmanager
             Dim temp As ListViewItem
 
-            vertical1 = vertical
             m = 0
-            ver1 = New verticalindex
             ListView1.Items.Clear()
             ' Same selection sort as ascend, with the comparison reversed.
-            For i As Integer = 0 To vertical1.Count - 2
-                r = New exmanager()
-                r = CType(records.Item(CType(vertical1.Item(i), verticalindex).index), exmanager)
-                max = CStr(r.amount)
+            For i As Integer = 0 To vertical.Count - 2
+                r = CType(records.Item(CType(vertical.Item(i), verticalindex).index), exmanager)
+                max = r.amount
                 m = i
-                For j As Integer = i + 1 To vertical1.Count - 1
-                    rec = New exmanager()
-                    ver2 = New verticalindex
-                    ver2 = CType(vertical1.Item(j), verticalindex)
+                For j As Integer = i + 1 To vertical.Count - 1
+                    ver2 = CType(vertical.Item(j), verticalindex)
                     rec = CType(records.Item(ver2.index), exmanager)
-                    If CDbl(max) < CDbl(rec.amount) Then
+                    If max < rec.amount Then
                         m = j
                         max = rec.amount
                     End If
                 Next
-                ver1 = CType(vertical1.Item(i), verticalindex)
-                vertical1.Item(i) = vertical1.Item(m)
-                vertical1.Item(m) = ver1
+                ver1 = CType(vertical.Item(i), verticalindex)
+                vertical.Item(i) = vertical.Item(m)
+                vertical.Item(m) = ver1
             Next i
             '' load the values in records arraylist in vertical arraylist
 
-            For x As Integer = 0 To vertical1.Count - 1
-                r2 = New exmanager()
-                ver3 = New verticalindex
-                ver3 = CType(vertical1.Item(x), verticalindex)
+            For x As Integer = 0 To vertical.Count - 1
+                ver3 = CType(vertical.Item(x), verticalindex)
                 r2 = CType(records.Item(ver3.index), exmanager)
                 temp = New ListViewItem()
                 temp.SubItems.Add(r2.dates)
@@ -929,8 +896,6 @@ Public Class view
 
         SumTemp = 0.0
         For i = 0 To vertical.Count - 1
-            r = New exmanager()
-            ver2 = New verticalindex
             ver2 = CType(vertical.Item(i), verticalindex)
             r = CType(records.Item(ver2.index), exmanager)
             If Not (r.mod_char = "d") Then
@@ -1081,7 +1046,6 @@ Public Class view
 
     Public Sub ascendDate()    ''sorts date in ascending order
         Try
-            Dim vertical1 As ArrayList
             Dim r As exmanager
             Dim min As String
             Dim m As Integer
@@ -1092,20 +1056,15 @@ Public Class view
             Dim r2 As exmanager
             Dim temp As ListViewItem
 
-            vertical1 = vertical
             m = 0
-            ver1 = New verticalindex
             ListView1.Items.Clear()
             ' Same selection sort as ascend, keyed on date.
-            For i As Integer = 0 To vertical1.Count - 2
-                r = New exmanager()
-                r = CType(records.Item(CType(vertical1.Item(i), verticalindex).index), exmanager)
+            For i As Integer = 0 To vertical.Count - 2
+                r = CType(records.Item(CType(vertical.Item(i), verticalindex).index), exmanager)
                 min = r.dates
                 m = i
-                For j As Integer = i + 1 To vertical1.Count - 1
-                    rec = New exmanager()
-                    ver2 = New verticalindex
-                    ver2 = CType(vertical1.Item(j), verticalindex)
+                For j As Integer = i + 1 To vertical.Count - 1
+                    ver2 = CType(vertical.Item(j), verticalindex)
 
                     rec = CType(records.Item(ver2.index), exmanager)
                     ' Dates are stored as text and parsed on every comparison. Each r.dates must
@@ -1116,16 +1075,14 @@ Public Class view
                         min = rec.dates
                     End If
                 Next
-                ver1 = CType(vertical1.Item(i), verticalindex)
-                vertical1.Item(i) = vertical1.Item(m)
-                vertical1.Item(m) = ver1
+                ver1 = CType(vertical.Item(i), verticalindex)
+                vertical.Item(i) = vertical.Item(m)
+                vertical.Item(m) = ver1
             Next i
             '' load the values in records arraylist in vertical arraylist
 
-            For x As Integer = 0 To vertical1.Count - 1
-                r2 = New exmanager()
-                ver3 = New verticalindex
-                ver3 = CType(vertical1.Item(x), verticalindex)
+            For x As Integer = 0 To vertical.Count - 1
+                ver3 = CType(vertical.Item(x), verticalindex)
                 r2 = CType(records.Item(ver3.index), exmanager)
                 temp = New ListViewItem()
                 temp.SubItems.Add(r2.dates)
@@ -1153,7 +1110,6 @@ Public Class view
     Public Sub descendDate()    ''sorts date in descending order
         Try
 
-            Dim vertical1 As ArrayList
             Dim r As exmanager
             Dim max As String
             Dim m As Integer
@@ -1164,35 +1120,28 @@ Public Class view
             Dim r2 As exmanager
             Dim temp As ListViewItem
 
-            vertical1 = vertical
             m = 0
-            ver1 = New verticalindex
             ListView1.Items.Clear()
-            For i As Integer = 0 To vertical1.Count - 2
-                r = New exmanager()
-                r = CType(records.Item(CType(vertical1.Item(i), verticalindex).index), exmanager)
+            For i As Integer = 0 To vertical.Count - 2
+                r = CType(records.Item(CType(vertical.Item(i), verticalindex).index), exmanager)
                 max = r.dates
                 m = i
-                For j As Integer = i + 1 To vertical1.Count - 1
-                    rec = New exmanager()
-                    ver2 = New verticalindex
-                    ver2 = CType(vertical1.Item(j), verticalindex)
+                For j As Integer = i + 1 To vertical.Count - 1
+                    ver2 = CType(vertical.Item(j), verticalindex)
                     rec = CType(records.Item(ver2.index), exmanager)
                     If Date.Compare(CType(max, Date), CType(rec.dates, Date)) < 0 Then
                         m = j
                         max = rec.dates
                     End If
                 Next
-                ver1 = CType(vertical1.Item(i), verticalindex)
-                vertical1.Item(i) = vertical1.Item(m)
-                vertical1.Item(m) = ver1
+                ver1 = CType(vertical.Item(i), verticalindex)
+                vertical.Item(i) = vertical.Item(m)
+                vertical.Item(m) = ver1
             Next i
             '' load the values in records arraylist in vertical arraylist
 
-            For x As Integer = 0 To vertical1.Count - 1
-                r2 = New exmanager()
-                ver3 = New verticalindex
-                ver3 = CType(vertical1.Item(x), verticalindex)
+            For x As Integer = 0 To vertical.Count - 1
+                ver3 = CType(vertical.Item(x), verticalindex)
                 r2 = CType(records.Item(ver3.index), exmanager)
                 temp = New ListViewItem()
                 temp.SubItems.Add(r2.dates)
@@ -1292,7 +1241,6 @@ Public Class view
             vertical.Clear()
             ListView1.Items.Clear()     ''adds new records into listview
             For i = 0 To records.Count - 1
-                r = New exmanager()
                 r = CType(records.Item(i), exmanager)
                 If Not (r.mod_char = "d") And type = r.type Then
                     index = New verticalindex
