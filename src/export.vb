@@ -267,9 +267,8 @@ Public Class export
             If IO.File.Exists(TextBox1.Text) Then
                 Dim ans As Integer
                 ans = MessageBox.Show("File Already exists, replace existing?", "MileageManager", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
-                ' 1 is DialogResult.OK. Cancel is the default button, so replacing needs an
-                ' explicit choice.
-                If ans = 1 Then 'ok
+                ' Cancel is the default button, so replacing needs an explicit choice.
+                If ans = DialogResult.OK Then
                     startExporting()
                 Else
                     Exit Sub

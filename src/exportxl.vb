@@ -327,9 +327,8 @@ Public Class exportxl
         Try
             If File.Exists(TextBox1.Text) Then
                 Dim msgAns As Integer = MessageBox.Show("File Already exists, replace existing?", "MileageManager", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
-                ' 1 is DialogResult.OK. Cancel is the default button, so an accidental Enter does
-                ' not overwrite the file.
-                If msgAns = 1 Then
+                ' Cancel is the default button, so an accidental Enter does not overwrite the file.
+                If msgAns = DialogResult.OK Then
                     startExporting()
                 Else
                     Exit Sub
